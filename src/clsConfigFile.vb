@@ -1,0 +1,459 @@
+Public Class clsConfigFile
+    ''' <summary>
+    ''' The A variants convert text through the system ANSI code page, so characters that page
+    ''' cannot represent do not survive a write and read back.
+    ''' </summary>
+    Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+
+    ''' <summary>
+    ''' Thin wrappers over the Win32 profile calls. Section, key, value and file path are passed
+    ''' through unchanged, and the API's integer result is returned as is.
+    ''' </summary>
+    Public Shared Function mFnWriteValue(ByVal aStrApplicationName As String, ByVal aStrKeyName As String, ByVal aStrString As String, ByVal aStrFileName As String) As Integer
+        Return WritePrivateProfileString(aStrApplicationName, aStrKeyName, aStrString, aStrFileName)
+    End Function
+
+    Public Shared Function mFnReadValue(ByVal aStrApplicationName As String, ByVal aStrKeyName As String, ByVal aStrDefault As String, ByVal aStrReturnedString As String, ByVal aIntSize As Integer, ByVal aStrFileName As String) As Integer
+        Return GetPrivateProfileString(aStrApplicationName, aStrKeyName, aStrDefault, aStrReturnedString, aIntSize, aStrFileName)
+    End Function
+
+    '保存到默认文件
+    Public Shared Sub mPrSaveToDefaultFile(ByVal aObjDateTime As clsCalDateTime)
+        ' The project name is taken from the object itself, so the default file always stores the
+        ' name the object currently carries.
+        mFnSaveAsPj(aObjDateTime.mPrpPjName, aObjDateTime, Application.StartupPath & "\default.timer")
+    End Sub
+
+    Public Shared Sub mPrReadDefaultConfig(ByRef aObjDatetime As clsCalDateTime)
+        Dim lstrDateTime As New clsCalDateTime
+        mFnOpenAsPj(lstrDateTime, Application.StartupPath & "\default.timer")
+        ' The caller's reference is replaced even when the load fails. The caller may then hold an
+        ' object whose fields before the failing key were loaded and the rest left as constructed.
+        aObjDatetime = lstrDateTime
+    End Sub
+
+    Public Shared Function mFnSaveAsPj(ByVal aStrPjName As String, ByVal aObjDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
+        Try
+            Dim lStrFilePath As String
+            lStrFilePath = aStrFilePath
+            ' WritePrivateProfileString reports failure through its return value, which is ignored
+            ' here. True means only that no exception was thrown, not that every key reached the
+            ' file.
+            WritePrivateProfileString("DefaultSaveInfo", "PjName", aStrPjName, lStrFilePath)
+
+            lStrFilePath = aStrFilePath
+            WritePrivateProfileString("DefaultSaveInfo", "StartDateTime", aObjDateTime.mPrpStartDateTime.ToString, lStrFilePath)
+
+            lStrFilePath = aStrFilePath
+            WritePrivateProfileString("DefaultSaveInfo", "StopDateTime", aObjDateTime.mPrpStopDateTime.ToString, lStrFilePath)
+
+            lStrFilePath = aStrFilePath
+            WritePrivateProfileString("DefaultSaveInfo", "Term", aObjDateTime.mPrpTerm.ToString, lStrFilePath)
+
+            Return True
+
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Loads the DefaultSaveInfo section written by mFnSaveAsPj into an existing object. Keys
+    ''' missing from the file fall back to the built-in name and the current time.
+    ''' </summary>
+    Public Shared Function mFnOpenAsPj(ByRef aStrDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
+        ' Each buffer is pre-filled with nulls and the API writes the value into it followed by a
+        ' terminator. The value is the text before the first null. A buffer of N characters holds
+        ' at most N - 1 of them, so dates longer than 19 characters come back cut short.
+        Dim lStrStartDateTime As String = New String(Chr(0), 20)
+        Dim lStrStopDateTime As String = New String(Chr(0), 20)
+        Dim lStrPjName As String = New String(Chr(0), 50)
+        Dim lStrTerm As String = New String(Chr(0), 50)
+        Dim lStrFilePath As String
+
+        Try
+            '文件路径全局修改
+            lStrFilePath = aStrFilePath
+            GetPrivateProfileString("DefaultSaveInfo", "PjName", "默认", lStrPjName, lStrPjName.Length, lStrFilePath)
+            lStrFilePath = aStrFilePath
+            GetPrivateProfileString("DefaultSaveInfo", "StartDateTime", Date.Now.ToString, lStrStartDateTime, lStrStartDateTime.Length, lStrFilePath)
+            lStrFilePath = aStrFilePath
+            GetPrivateProfileString("DefaultSaveInfo", "StopDateTime", Date.Now.ToString, lStrStopDateTime, lStrStopDateTime.Length, lStrFilePath)
+            lStrFilePath = aStrFilePath
+            GetPrivateProfileString("DefaultSaveInfo", "Term", Date.Now.ToString, lStrTerm, lStrTerm.Length, lStrFilePath)
+
+            ' Assignments happen one at a time, so an exception part-way leaves the object partly
+            ' updated when False is returned.
+            aStrDateTime.mPrpPjName = Split(lStrPjName, Chr(0))(0)
+            ' Date.Parse reads with the current culture and the save side uses Date.ToString, also
+            ' culture-dependent. A file written under one regional setting may fail to parse under
+            ' another, and the load then returns False.
+            aStrDateTime.mPrpStartDateTime = Date.Parse(Split(lStrStartDateTime, Chr(0))(0))
+            aStrDateTime.mPrpStopDateTime = Date.Parse(Split(lStrStopDateTime, Chr(0))(0))
+            ' CLng throws on text that is not a number, which ends the load with False after the
+            ' name and both dates have already been set.
+            aStrDateTime.mPrpTerm = CLng(Split(lStrTerm, Chr(0))(0))
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Reads the ConfigInfo section of config.ini beside the executable. A missing file or key
+    ''' yields the defaults and still returns True, so True does not mean the file exists.
+    ''' </summary>
+    Public Shared Function mFnReadConfig(ByRef aObjConfigStruct As clsConfigStruct) As Boolean
+        Dim lStrConfig As String
+
+        Try
+            ' A two-character buffer keeps only the first character of each flag. The flag test
+            ' below is therefore true for any stored value that starts with 1.
+            lStrConfig = New String(Chr(0), 2)
+            GetPrivateProfileString("ConfigInfo", "SystemLoad", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpSystemLoad = True
+            Else
+                aObjConfigStruct.mPrpSystemLoad = False
+            End If
+
+            ' Reusing the buffer without clearing it works because each call writes its own
+            ' terminator after the new value, so leftovers from the previous key sit beyond the
+            ' first null.
+            GetPrivateProfileString("ConfigInfo", "RunLast", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpRunLast = True
+            Else
+                aObjConfigStruct.mPrpRunLast = False
+            End If
+
+            GetPrivateProfileString("ConfigInfo", "LoadMin", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpLoadMin = True
+            Else
+                aObjConfigStruct.mPrpLoadMin = False
+            End If
+
+            GetPrivateProfileString("ConfigInfo", "CloseMin", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpCloseMin = True
+            Else
+                aObjConfigStruct.mPrpCloseMin = False
+            End If
+
+            GetPrivateProfileString("ConfigInfo", "FFormOn", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpFFormOn = True
+            Else
+                aObjConfigStruct.mPrpFFormOn = False
+            End If
+
+            GetPrivateProfileString("ConfigInfo", "OnClock", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpOnClock = True
+            Else
+                aObjConfigStruct.mPrpOnClock = False
+            End If
+
+            GetPrivateProfileString("ConfigInfo", "OnClockWithYear", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigStruct.mPrpOnClockWithYear = True
+            Else
+                aObjConfigStruct.mPrpOnClockWithYear = False
+            End If
+
+            ' Longer buffers are allocated here because skin names and file paths do not fit the
+            ' two-character flag buffer. A path longer than 499 characters would be cut short.
+            lStrConfig = New String(Chr(0), 100)
+            GetPrivateProfileString("ConfigInfo", "SkinName", "Default", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            aObjConfigStruct.mPrpSkinName = Split(lStrConfig, Chr(0))(0)
+
+            lStrConfig = New String(Chr(0), 500)
+            GetPrivateProfileString("ConfigInfo", "SoundFilePath", Application.StartupPath & "\Sound\music.wav", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            aObjConfigStruct.mPrpSoundFilePath = Split(lStrConfig, Chr(0))(0)
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Every flag is stored as "1" or "0", the only forms the reader tests for. SkinName is not
+    ''' written here. mFnWriteSkinName is the only writer of that key.
+    ''' </summary>
+    Public Shared Function mFnWriteConfig(ByVal aObjConfigStruct As clsConfigStruct) As Boolean
+        Dim lStrConfig As String
+
+        Try
+            If aObjConfigStruct.mPrpSystemLoad Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "SystemLoad", lStrConfig, Application.StartupPath & "\config.ini")
+            If aObjConfigStruct.mPrpRunLast Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "RunLast", lStrConfig, Application.StartupPath & "\config.ini")
+
+            If aObjConfigStruct.mPrpLoadMin Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "LoadMin", lStrConfig, Application.StartupPath & "\config.ini")
+
+            If aObjConfigStruct.mPrpFFormOn Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "FFormOn", lStrConfig, Application.StartupPath & "\config.ini")
+
+            If aObjConfigStruct.mPrpCloseMin Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "CloseMin", lStrConfig, Application.StartupPath & "\config.ini")
+
+            If aObjConfigStruct.mPrpOnClock Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "OnClock", lStrConfig, Application.StartupPath & "\config.ini")
+
+            If aObjConfigStruct.mPrpOnClockWithYear Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+            WritePrivateProfileString("ConfigInfo", "OnClockWithYear", lStrConfig, Application.StartupPath & "\config.ini")
+
+            lStrConfig = aObjConfigStruct.mPrpSoundFilePath
+            WritePrivateProfileString("ConfigInfo", "SoundFilePath", lStrConfig, Application.StartupPath & "\config.ini")
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    '写入浮动窗体的配置信息
+    Public Shared Function mFnWriteFFormConfig(ByVal aObjConfigFloatForm As clsConfigFloatForm) As Boolean
+        Dim lStrConfig As String
+        Try
+            ' Stored as "X,Y", the form mFnReadFFormConfig splits on the first comma.
+            lStrConfig = aObjConfigFloatForm.mPrpLocation.X.ToString & "," & aObjConfigFloatForm.mPrpLocation.Y.ToString
+
+            WritePrivateProfileString("FloatFormInfo", "FloatFormLocation", lStrConfig, Application.StartupPath & "\config.ini")
+            If aObjConfigFloatForm.mPrpLocked Then
+                lStrConfig = "1"
+            Else
+                lStrConfig = "0"
+            End If
+
+            WritePrivateProfileString("FloatFormInfo", "FloatFormLock", lStrConfig, Application.StartupPath & "\config.ini")
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    '读取浮动窗体的配置信息
+    Public Shared Function mFnReadFFormConfig(ByRef aObjConfigFloatForm As clsConfigFloatForm) As Boolean
+        Dim lStrConfig As String
+
+        Dim lStrArryConfig() As String
+
+        Try
+            lStrConfig = New String(Chr(0), 20)
+            GetPrivateProfileString("FloatFormInfo", "FloatFormLocation", "0,0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            ' The limit of 2 keeps everything after the first comma in the second part, so
+            ' "120,-45" gives X=120, Y=-45. A value with no comma gives only one part, and the
+            ' index error makes the function return False.
+            lStrArryConfig = Split(Split(lStrConfig, Chr(0))(0), ",", 2)
+
+            aObjConfigFloatForm.mPrpLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
+
+            ' The buffer is reset to two characters so the lock flag is read the same way as the
+            ' ConfigInfo flags.
+            lStrConfig = New String(Chr(0), 2)
+            GetPrivateProfileString("FloatFormInfo", "FloatFormLock", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            If Split(lStrConfig, Chr(0))(0) = "1" Then
+                aObjConfigFloatForm.mPrpLocked = True
+            Else
+                aObjConfigFloatForm.mPrpLocked = False
+            End If
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    '读取皮肤设置信息
+    Public Shared Function mFnReadSkinConfig(ByRef aObjSkinStruct As clsConfigSkinStruct) As Boolean
+        Dim lStrSkin As String
+        ' The skin name selects the folder Skin\<name>\skin.ini under the executable's directory,
+        ' and every key below is read from that one file.
+        Dim lStrSkinName As String = aObjSkinStruct.mPrpSkinName.ToString
+        Dim lStrArryConfig As String()
+
+        Try
+            lStrSkin = New String(Chr(0), 20)
+
+            GetPrivateProfileString("SkinInfo", "LockBtmColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            ' The four parts are alpha, red, green, blue, matching the order mFnWriteSkinConfig
+            ' writes. For example, "255,0,128,64" gives A=255, R=0, G=128, B=64. Any part outside
+            ' 0-255 makes FromArgb throw, and the function returns False.
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
+
+            aObjSkinStruct.mPrpLockBtmColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
+
+            GetPrivateProfileString("SkinInfo", "CloseBtmColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
+
+            aObjSkinStruct.mPrpCloseBtmColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
+
+            GetPrivateProfileString("SkinInfo", "TitleColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
+
+            aObjSkinStruct.mPrpTitleColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
+
+            GetPrivateProfileString("SkinInfo", "NumberColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
+
+            aObjSkinStruct.mPrpNumColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
+
+            GetPrivateProfileString("SkinInfo", "TransparentColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
+
+            aObjSkinStruct.mPrTransparentColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
+
+            GetPrivateProfileString("SkinInfo", "LockBtmLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            ' Locations use only two parts. With a limit of 2, a stored "30,12" gives X=30, Y=12.
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
+
+            aObjSkinStruct.mPrpLockBtmLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
+
+            GetPrivateProfileString("SkinInfo", "CloseBtmLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
+
+            aObjSkinStruct.mPrpCloseBtmLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
+
+            GetPrivateProfileString("SkinInfo", "TitleLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
+
+            aObjSkinStruct.mPrpTitleLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
+
+            GetPrivateProfileString("SkinInfo", "NumberLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
+
+            aObjSkinStruct.mPrpNumLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    '写入皮肤的设置信息
+    Public Shared Function mFnWriteSkinConfig(ByVal aObjSkinStruct As clsConfigSkinStruct) As Boolean
+        Dim lStrSkin As String
+        ' Seven slots hold four numbers and three commas, so String.Concat yields "A,R,G,B" such
+        ' as "255,0,128,64".
+        Dim lArryStrRGBA(6) As String
+
+        Try
+            lArryStrRGBA(0) = aObjSkinStruct.mPrpCloseBtmColor.A.ToString
+            lArryStrRGBA(1) = ","
+            lArryStrRGBA(2) = aObjSkinStruct.mPrpCloseBtmColor.R.ToString
+            lArryStrRGBA(3) = ","
+            lArryStrRGBA(4) = aObjSkinStruct.mPrpCloseBtmColor.G.ToString
+            lArryStrRGBA(5) = ","
+            lArryStrRGBA(6) = aObjSkinStruct.mPrpCloseBtmColor.B.ToString
+            lStrSkin = String.Concat(lArryStrRGBA)
+
+            WritePrivateProfileString("SkinInfo", "CloseBtmColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lArryStrRGBA(0) = aObjSkinStruct.mPrpLockBtmColor.A.ToString
+            lArryStrRGBA(1) = ","
+            lArryStrRGBA(2) = aObjSkinStruct.mPrpLockBtmColor.R.ToString
+            lArryStrRGBA(3) = ","
+            lArryStrRGBA(4) = aObjSkinStruct.mPrpLockBtmColor.G.ToString
+            lArryStrRGBA(5) = ","
+            lArryStrRGBA(6) = aObjSkinStruct.mPrpLockBtmColor.B.ToString
+            lStrSkin = String.Concat(lArryStrRGBA)
+
+            WritePrivateProfileString("SkinInfo", "LockBtmColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lArryStrRGBA(0) = aObjSkinStruct.mPrpTitleColor.A.ToString
+            lArryStrRGBA(1) = ","
+            lArryStrRGBA(2) = aObjSkinStruct.mPrpTitleColor.R.ToString
+            lArryStrRGBA(3) = ","
+            lArryStrRGBA(4) = aObjSkinStruct.mPrpTitleColor.G.ToString
+            lArryStrRGBA(5) = ","
+            lArryStrRGBA(6) = aObjSkinStruct.mPrpTitleColor.B.ToString
+            lStrSkin = String.Concat(lArryStrRGBA)
+
+            WritePrivateProfileString("SkinInfo", "TitleColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lArryStrRGBA(0) = aObjSkinStruct.mPrpNumColor.A.ToString
+            lArryStrRGBA(1) = ","
+            lArryStrRGBA(2) = aObjSkinStruct.mPrpNumColor.R.ToString
+            lArryStrRGBA(3) = ","
+            lArryStrRGBA(4) = aObjSkinStruct.mPrpNumColor.G.ToString
+            lArryStrRGBA(5) = ","
+            lArryStrRGBA(6) = aObjSkinStruct.mPrpNumColor.B.ToString
+            lStrSkin = String.Concat(lArryStrRGBA)
+
+            WritePrivateProfileString("SkinInfo", "NumberColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lArryStrRGBA(0) = aObjSkinStruct.mPrTransparentColor.A.ToString
+            lArryStrRGBA(1) = ","
+            lArryStrRGBA(2) = aObjSkinStruct.mPrTransparentColor.R.ToString
+            lArryStrRGBA(3) = ","
+            lArryStrRGBA(4) = aObjSkinStruct.mPrTransparentColor.G.ToString
+            lArryStrRGBA(5) = ","
+            lArryStrRGBA(6) = aObjSkinStruct.mPrTransparentColor.B.ToString
+            lStrSkin = String.Concat(lArryStrRGBA)
+
+            WritePrivateProfileString("SkinInfo", "TransparentColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            ' Locations are written as "X,Y" to match the two-part split in mFnReadSkinConfig.
+            lStrSkin = aObjSkinStruct.mPrpCloseBtmLocation.X.ToString & "," & aObjSkinStruct.mPrpCloseBtmLocation.Y.ToString
+
+            WritePrivateProfileString("SkinInfo", "CloseBtmLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lStrSkin = aObjSkinStruct.mPrpLockBtmLocation.X.ToString & "," & aObjSkinStruct.mPrpLockBtmLocation.Y.ToString
+
+            WritePrivateProfileString("SkinInfo", "LockBtmLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lStrSkin = aObjSkinStruct.mPrpTitleLocation.X.ToString & "," & aObjSkinStruct.mPrpTitleLocation.Y.ToString
+
+            WritePrivateProfileString("SkinInfo", "TitleLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            lStrSkin = aObjSkinStruct.mPrpNumLocation.X.ToString & "," & aObjSkinStruct.mPrpNumLocation.Y.ToString
+
+            WritePrivateProfileString("SkinInfo", "NumberLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    '写入皮肤名称
+    Public Shared Function mFnWriteSkinName(ByVal aStrSkinName As String) As Boolean
+        Dim lStrConfig As String
+        Try
+            lStrConfig = aStrSkinName
+
+            WritePrivateProfileString("ConfigInfo", "SkinName", lStrConfig, Application.StartupPath & "\config.ini")
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+End Class
