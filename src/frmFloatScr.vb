@@ -49,6 +49,16 @@ Public Class frmFloatScr
         End If
     End Sub
 
+    Private Sub frmFloatScr_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' A locked (topmost) form is not dragged. The grab point is kept in the coordinates of the
+        ' control that was pressed, which frmFloatScr_MouseMove subtracts from the cursor.
+        If TopMost = False And e.Button = MouseButtons.Left Then
+            mBlnFormDragging = True
+            mObjPointClicked = e.Location
+            Me.Cursor = Cursors.SizeAll
+        End If
+    End Sub
+
     Private Sub frmFloatScr_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, lblTitle.MouseUp, lblTimeValue.MouseUp
         ' A locked (topmost) form skips this, so its drag state is not reset and its position is
         ' not saved here.

@@ -133,6 +133,17 @@ Public Class frmSkinSetting
 #Region "窗体拖放控件处理"
 
     ''' <summary>
+    ''' 开始拖动标签: 记下按下时在标签内的位置, lble_MouseMove 以此计算标签的新位置
+    ''' </summary>
+    Private Sub lbl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            mBlnFormDragging = True
+            mObjPointClicked = e.Location
+            sender.Cursor = Cursors.SizeAll
+        End If
+    End Sub
+
+    ''' <summary>
     ''' 移动窗体前处理#1
     ''' </summary>
     ''' <param name="sender"></param>
@@ -464,7 +475,7 @@ Public Class frmSkinSetting
 
         Dim lObjImage As Image
         Try
-            lObjImage = Image.FromFile(mStrBackGroundImgPath)
+            lObjImage = Image.FromFile(mStrBackGroundImgPath.Replace("\", IO.Path.DirectorySeparatorChar))
         Catch lObjException
             MessageBox.Show(Replace("加载 %P1 皮肤时出现异常，可能源图片文件已经不存在，请检查！", "%P1", lsbSkinName.SelectedItem), "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             mPrSetSkinEditerCtls()
