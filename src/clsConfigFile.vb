@@ -1,12 +1,5 @@
 Public Class clsConfigFile
     ''' <summary>
-    ''' The A variants convert text through the system ANSI code page, so characters that page
-    ''' cannot represent do not survive a write and read back.
-    ''' </summary>
-    Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-
-    ''' <summary>
     ''' Thin wrappers over the Win32 profile calls. Section, key, value and file path are passed
     ''' through unchanged, and the API's integer result is returned as is.
     ''' </summary>

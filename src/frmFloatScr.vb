@@ -266,13 +266,13 @@ Public Class frmFloatScr
         mObjConfigSkinStruct.mPrpSkinName = mObjConfigFileStruct.mPrpSkinName
         Dim tmpImg As Image
         Try
-            tmpImg = Image.FromFile(mStrBackGroundImgPath)
+            tmpImg = Image.FromFile(mStrBackGroundImgPath.Replace("\", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
             MessageBox.Show(Replace("加载 %P1 皮肤时出现异常，可能源图片文件已经不存在，请检查！", "%P1", mObjConfigSkinStruct.mPrpSkinName) + "将使用默认皮肤！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             mStrBackGroundImgPath = Application.StartupPath + "\Skin\Default\skin.png"
             ' This load is outside the Try, so if the Default skin file is missing too, the
             ' exception leaves this method.
-            tmpImg = Image.FromFile(mStrBackGroundImgPath)
+            tmpImg = Image.FromFile(mStrBackGroundImgPath.Replace("\", IO.Path.DirectorySeparatorChar))
             mObjConfigFileStruct.mPrpSkinName = "Default"
             mObjConfigSkinStruct.mPrpSkinName = "Default"
             clsConfigFile.mFnWriteSkinName("Default")
