@@ -383,9 +383,10 @@ Partial Public Class frmTimer
 
         If mObjConfigFileStruct.mPrpLoadMin Then           '如果最大化运行,则让窗体缩小
             ' Setting WindowState before the form is shown does not hide it by itself, so the
-            ' SizeChanged handler is called directly to hide the form to the tray.
+            ' SizeChanged handler is queued to hide the form to the tray once it is shown; its
+            ' ShowInTaskbar change recreates the window, which Mono cannot do while showing it.
             Me.WindowState = FormWindowState.Minimized
-            frmTimer_SizeChanged(sender, e)
+            Me.BeginInvoke(New EventHandler(AddressOf frmTimer_SizeChanged), sender, e)
         End If
 
     End Sub
