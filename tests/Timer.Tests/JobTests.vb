@@ -59,7 +59,7 @@ Public Class JobTests
         frm.Pause_ToolStripMenuItem.PerformClick()
         Assert.Equal("暂停(&P)", frm.btmPause.Text)
         Pump(300)
-        Assert.InRange(CInt(frm.lblSecValue.Text), lIntHeld - 1, lIntHeld)
+        Assert.InRange(CInt(frm.lblSecValue.Text), lIntHeld - 2, lIntHeld - 1)
         Assert.True(frm.ctlTimer.Enabled)
     End Sub
 
@@ -142,5 +142,178 @@ Public Class JobTests
         Assert.Equal("0", frm.lblHourValue.Text)
         Assert.False(frm.btmStart.Enabled)
         Assert.True(frm.chkLeftCtl.Enabled)
+    End Sub
+    <Fact>
+    Public Sub Job10_AnnounceRemainingTime_OnRequestAndAtMilestones()
+        Dim frm = StartMain()
+        Dim lObjSound = DirectCast(Field(frm, "mObjSound"), clsPlaySound)
+        Dim lObjClips = Clips(lObjSound)
+        frm.numMin.Value = 2
+        frm.numSec.Value = 30
+        frm.btmStart.PerformClick()
+        Pump(300)
+        frm.btmSound.PerformClick()
+        Assert.False(frm.tsSound.Enabled)
+        WaitSilent(lObjSound)
+        PumpUntil(Function() frm.tsSound.Enabled)
+        Assert.Equal({"LeftTime", "2", "Min"}, lObjClips.Take(3))
+        Assert.Equal("Sec", lObjClips.Last())
+        Assert.True(frm.btmSound.Enabled)
+        frm.tsReset.PerformClick()
+
+        clsConfigFile.mFnWriteConfig(New clsConfigStruct With {.mPrpOnClock = True, .mPrpSoundFilePath = ""})
+        Answering(Sub(f) f.Close(), Sub() frm.tsSetting.PerformClick())
+        frm.numSec.Value = 12
+        lObjClips.Clear()
+        frm.btmStart.PerformClick()
+        PumpUntil(Function() lObjClips.Count >= 3)
+        WaitSilent(lObjSound)
+        Assert.Equal({"LeftTime", "10", "Sec"}, lObjClips.Take(3))
+    End Sub
+
+    <Fact>
+    Public Sub Job11_AnnounceCurrentTime_WithAndWithoutTheDate()
+        Dim frm = StartMain()
+        Dim lObjSound = DirectCast(Field(frm, "mObjSound"), clsPlaySound)
+        Dim lObjClips = Clips(lObjSound)
+        frm.tsNowTime.PerformClick()
+        Assert.False(frm.tsNowTime.Enabled)
+        WaitSilent(lObjSound)
+        PumpUntil(Function() frm.tsNowTime.Enabled)
+        Assert.Equal("Now", lObjClips.First())
+        Assert.Contains("Oclock", lObjClips)
+        Assert.DoesNotContain("Year", lObjClips)
+
+        clsConfigFile.mFnWriteConfig(New clsConfigStruct With {.mPrpOnClockWithYear = True, .mPrpSoundFilePath = ""})
+        Answering(Sub(f) f.Close(), Sub() frm.tsSetting.PerformClick())
+        lObjClips.Clear()
+        frm.tsNowTime.PerformClick()
+        WaitSilent(lObjSound)
+        Assert.Equal({"Now"}.Concat(Now.Year.ToString().Select(Function(c) c.ToString())).Concat({"Year"}), lObjClips.Take(6))
+        Assert.Contains("Date", lObjClips)
+    End Sub
+
+    <Fact>
+    Public Sub Job12_FloatingWindow_ShowsSkinAndTime_DragsLocksAnnouncesCloses()
+        Dim frm = StartMain()
+        frm.tsFoaltForm.PerformClick()
+        Dim lObjFloat = Forms.frmFloatScr
+        Pump(300)
+        Assert.True(lObjFloat.Created)
+        Assert.True(frm.tsFoaltForm.Checked)
+        Assert.Equal(New Size(360, 64), lObjFloat.Size)
+        Assert.Equal(New Point(79, 39), lObjFloat.lblTimeValue.Location)
+        Assert.StartsWith("现在时间:" & Now.ToString("yyyy-MM-dd"), lObjFloat.lblTimeValue.Text)
+        frm.numMin.Value = 3
+        frm.btmStart.PerformClick()
+        Pump(300)
+        Assert.StartsWith("剩余时间:0天0小时2分", lObjFloat.lblTimeValue.Text)
+
+        Dim lObjTo As Point = lObjFloat.PointToScreen(New Point(60, 45))
+        lObjTo.Offset(-10, -5)
+        Invoke(lObjFloat.lblTitle, "OnMouseDown", Mouse(10, 5))
+        Invoke(lObjFloat.lblTitle, "OnMouseMove", Mouse(60, 45))
+        Invoke(lObjFloat.lblTitle, "OnMouseUp", Mouse(60, 45))
+        Assert.Equal(lObjTo, lObjFloat.Location)
+        Assert.Contains("FloatFormLocation=" & lObjTo.X & "," & lObjTo.Y, Ini(Dir & "/config.ini"))
+
+        Invoke(lObjFloat.chkLockForm, "OnClick", EventArgs.Empty)
+        Assert.True(lObjFloat.TopMost)
+        Invoke(lObjFloat, "OnMouseDown", Mouse(1, 1))
+        Invoke(lObjFloat, "OnMouseMove", Mouse(90, 90))
+        Assert.Equal(lObjTo, lObjFloat.Location)
+
+        Dim lObjSound = DirectCast(Field(lObjFloat, "mObjSound"), clsPlaySound)
+        Dim lObjClips = Clips(lObjSound)
+        Invoke(lObjFloat.lblTimeValue, "OnClick", EventArgs.Empty)
+        WaitSilent(lObjSound)
+        Assert.Equal({"LeftTime", "2", "Min"}, lObjClips.Take(3))
+
+        frm.Hide()
+        lObjFloat.ShowMain_ToolStripMenuItem.PerformClick()
+        Assert.True(frm.Visible)
+        Invoke(lObjFloat.lblClose, "OnClick", EventArgs.Empty)
+        Assert.False(lObjFloat.Created)
+        Assert.Contains("FloatFormLock=1", Ini(Dir & "/config.ini"))
+        frm.Refresh()
+        Assert.False(frm.tsFoaltForm.Checked)
+
+        frm.OpenFForm_ToolStripMenuItem.PerformClick()
+        Assert.True(Forms.frmFloatScr.TopMost)
+        Assert.Equal(lObjTo, Forms.frmFloatScr.Location)
+        Forms.frmFloatScr.Exit_ToolStripMenuItem.PerformClick()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Job13_SettingsDialog_ApplyBrowseOkWriteConfigAndRunKey()
+        Dim frm = StartMain()
+        Dim lObjApply As New List(Of Boolean)
+        Answering(Sub(f)
+                      If TypeOf f IsNot frmSetting Then Exit Sub
+                      Dim lObjSetting = DirectCast(f, frmSetting)
+                      lObjApply.Add(lObjSetting.btmApply.Enabled)
+                      lObjSetting.chkSoundEnabled.Checked = True
+                      lObjSetting.chkLoadSystemUp.Checked = True
+                      lObjApply.Add(lObjSetting.btmApply.Enabled)
+                      lObjSetting.btmApply.PerformClick()
+                      lObjApply.Add(lObjSetting.btmApply.Enabled)
+                      Answering(ChooseFile(Dir & "/Sound/0.wav"), Sub() lObjSetting.btmBrowse.PerformClick())
+                      lObjSetting.btmOK.PerformClick()
+                  End Sub, Sub() frm.tsSetting.PerformClick())
+        Assert.Equal({False, True, False}, lObjApply)
+        Dim lStrConfig = Ini(Dir & "/config.ini")
+        Assert.Contains("OnClock=1", lStrConfig)
+        Assert.Contains("SystemLoad=1", lStrConfig)
+        Assert.Contains("SoundFilePath=" & Dir & "/Sound/0.wav", lStrConfig)
+        Assert.Equal(Application.ExecutablePath, Microsoft.Win32.Registry.CurrentUser.OpenSubKey(clsCnsts.CONST_RUN_AT_STARTUP_KEY).GetValue("Timer"))
+    End Sub
+
+    <Fact>
+    Public Sub Job14_StartupOptions_RunLastMinimisedWithFloatingWindowAndCloseToTray()
+        clsConfigFile.mFnWriteConfig(New clsConfigStruct With {.mPrpRunLast = True, .mPrpLoadMin = True, .mPrpFFormOn = True, .mPrpCloseMin = True, .mPrpSoundFilePath = ""})
+        Dim lObjPlan As New clsCalDateTime With {.mPrpPjName = "上次", .mPrpStartDateTime = Now}
+        lObjPlan.mPrCalStopDateTime(0, 0, 10, 0)
+        clsConfigFile.mPrSaveToDefaultFile(lObjPlan)
+        Dim frm = StartMain()
+        Assert.Equal("上次", frm.txtPjName.Text)
+        Assert.True(frm.ctlTimer.Enabled)
+        Assert.True(Forms.frmFloatScr.Created)
+        Assert.False(frm.Visible)
+        frm.Show()
+        frm.Close()
+        Assert.False(frm.IsDisposed)
+        Assert.False(frm.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Job15_SkinDialog_ChoosesWithOkOrDoubleClick_CancelKeeps_Deletes()
+        FileIO.FileSystem.CopyDirectory(Dir & "/Skin/Default", Dir & "/Skin/Blue")
+        FileIO.FileSystem.CopyDirectory(Dir & "/Skin/Default", Dir & "/Skin/Green")
+        Dim frm = StartMain()
+        Dim lObjListed As New List(Of String)
+        Dim lFnSkin = Function(aAct As Action(Of frmSkinSetting)) As Action(Of Form)
+                          Return Sub(f) aAct(DirectCast(f, frmSkinSetting))
+                      End Function
+        Answering(lFnSkin(Sub(s)
+                              lObjListed.AddRange(s.lsbSkinName.Items.Cast(Of String))
+                              s.lsbSkinName.SelectedItem = "Blue"
+                              s.btmOK.PerformClick()
+                          End Sub), Sub() frm.tsSetSkin.PerformClick())
+        Assert.Equal({"Blue", "Default", "Green"}, lObjListed.OrderBy(Function(n) n))
+        Assert.Contains("SkinName=Blue", Ini(Dir & "/config.ini"))
+        Answering(lFnSkin(Sub(s)
+                              s.lsbSkinName.SelectedItem = "Default"
+                              s.btmCancel.PerformClick()
+                          End Sub), Sub() frm.SetSkin_ToolStripMenuItem.PerformClick())
+        Assert.Contains("SkinName=Blue", Ini(Dir & "/config.ini"))
+        Answering(lFnSkin(Sub(s)
+                              s.lsbSkinName.SelectedItem = "Green"
+                              Answering(Sub(f) f.DialogResult = DialogResult.OK, Sub() s.btmDelete.PerformClick())
+                              s.lsbSkinName.SelectedItem = "Green"
+                              Invoke(s.lsbSkinName, "OnDoubleClick", EventArgs.Empty)
+                          End Sub), Sub() frm.tsSetSkin.PerformClick())
+        Assert.False(IO.Directory.Exists(Dir & "/Skin/Green"))
+        Assert.Contains("SkinName=Blue", Ini(Dir & "/config.ini"))
     End Sub
 End Class

@@ -93,7 +93,7 @@ Public MustInherit Class ProgramTest
     ''' </summary>
     Protected Shared Function Answering(ByVal aAnswer As Action(Of Form), ByVal aAct As Action) As List(Of String)
         Dim lObjSeen As New List(Of String)
-        Dim lObjHandled As New HashSet(Of Form)
+        Dim lObjHandled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Using lObjTimer As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler lObjTimer.Tick,
                 Sub()
