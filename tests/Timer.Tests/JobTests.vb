@@ -316,4 +316,91 @@ Public Class JobTests
         Assert.False(IO.Directory.Exists(Dir & "/Skin/Green"))
         Assert.Contains("SkinName=Blue", Ini(Dir & "/config.ini"))
     End Sub
+    <Fact>
+    Public Sub Job16_SkinEditor_DragsColoursPicksTransparentLoadsAndSaves()
+        Dim lObjEditor = Forms.frmSkinSetting
+        lObjEditor.Show()
+        lObjEditor.lsbSkinName.SelectedItem = "Default"
+        lObjEditor.btmEdit.PerformClick()
+        Assert.True(lObjEditor.pnlEditSpace.Visible)
+        Assert.Equal("Default", lObjEditor.txtSkinName.Text)
+        Assert.Equal(New Point(62, 16), lObjEditor.lblTitle.Location)
+        Assert.False(lObjEditor.btmSave.Enabled)
+
+        Invoke(lObjEditor.lblTitle, "OnMouseDown", Mouse(3, 3))
+        Invoke(lObjEditor.lblTitle, "OnMouseMove", Mouse(43, 23))
+        Invoke(lObjEditor.lblTitle, "OnMouseUp", Mouse(43, 23))
+        Assert.NotEqual(New Point(62, 16), lObjEditor.lblTitle.Location)
+        Assert.True(lObjEditor.btmSave.Enabled)
+
+        Answering(Sub(f)
+                      DirectCast(CommonDialogOf(f), ColorDialog).Color = Color.Blue
+                      f.DialogResult = DialogResult.OK
+                  End Sub, Sub() Invoke(lObjEditor.lblClose, "OnDoubleClick", EventArgs.Empty))
+        Assert.Equal(Color.Blue.ToArgb(), lObjEditor.lblClose.ForeColor.ToArgb())
+
+        Invoke(lObjEditor.pnlEditSpace, "OnDoubleClick", EventArgs.Empty)
+        Assert.False(lObjEditor.lblTitle.Visible)
+        Assert.NotEqual(Cursors.Default, lObjEditor.pnlEditSpace.Cursor)
+        Invoke(lObjEditor.pnlEditSpace, "OnMouseMove", Mouse(5, 5))
+        Invoke(lObjEditor.pnlEditSpace, "OnClick", Mouse(5, 5))
+        Assert.True(lObjEditor.lblTitle.Visible)
+        Assert.Equal(Color.FromArgb(245, 222, 179).ToArgb(), lObjEditor.pnlTransparentColor.BackColor.ToArgb())
+
+        lObjEditor.txtSkinName.Text = "Mine"
+        Answering(Sub(f) f.DialogResult = DialogResult.OK, Sub() lObjEditor.btmSave.PerformClick())
+        Dim lObjSaved As New clsConfigSkinStruct With {.mPrpSkinName = "Mine"}
+        Assert.True(clsConfigFile.mFnReadSkinConfig(lObjSaved))
+        Assert.True(IO.File.Exists(Dir & "/Skin/Mine/skin.png"))
+        Assert.Equal(Color.Blue.ToArgb(), lObjSaved.mPrpCloseBtmColor.ToArgb())
+        Assert.Equal(Color.FromArgb(245, 222, 179).ToArgb(), lObjSaved.mPrTransparentColor.ToArgb())
+        Assert.Equal(lObjEditor.lblTitle.Location, lObjSaved.mPrpTitleLocation)
+        Assert.Equal("Mine", lObjEditor.lsbSkinName.SelectedItem)
+
+        Answering(ChooseFile(Dir & "/Skin/Default/skin.png"), Sub() lObjEditor.btmLoad.PerformClick())
+        Assert.Equal("", lObjEditor.txtSkinName.Text)
+        Assert.Equal(Color.Black, lObjEditor.lblTitle.ForeColor)
+        Assert.Equal(New Size(360, 64), lObjEditor.pnlEditSpace.Size)
+    End Sub
+
+    <Fact>
+    Public Sub Job17_Tray_HiddenWindowRestores_ExitQuits()
+        ' Without a window manager nothing minimises a window here: start-up minimised hides it.
+        clsConfigFile.mFnWriteConfig(New clsConfigStruct With {.mPrpLoadMin = True, .mPrpSoundFilePath = ""})
+        Dim frm = StartMain()
+        Assert.False(frm.Visible)
+        Assert.False(frm.ShowInTaskbar)
+        Invoke(frm.ctlNotifyIcon, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(frm.Visible)
+        Assert.Equal(FormWindowState.Normal, frm.WindowState)
+        frm.Hide()
+        frm.Display_ToolStripMenuItem.PerformClick()
+        Assert.True(frm.Visible)
+        Assert.True(frm.ShowInTaskbar)
+        Invoke(frm.ctlNotifyIcon, "OnMouseClick", Mouse(1, 1))
+        frm.Exit_ToolStripMenuItem.PerformClick()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Job18_About_ShowsTheDialogWithTheTrayMenuLocked()
+        Dim frm = StartMain()
+        Dim lObjShown As New List(Of Boolean)
+        Answering(Sub(f)
+                      lObjShown.Add(TypeOf f Is dalgAbout AndAlso Not frm.ctlContextMenuStrip.Enabled)
+                      DirectCast(f, dalgAbout).OK_Button.PerformClick()
+                  End Sub, Sub() frm.tsAbout.PerformClick())
+        Assert.Equal({True}, lObjShown)
+        Assert.True(frm.ctlContextMenuStrip.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Job19_SessionEnd_ClosesEvenWhenClosingToTheTray()
+        clsConfigFile.mFnWriteConfig(New clsConfigStruct With {.mPrpCloseMin = True, .mPrpSoundFilePath = ""})
+        Dim frm = StartMain()
+        frm.Close()
+        Assert.False(frm.IsDisposed)
+        Invoke(frm, "WndProc", Message.Create(frm.Handle, &H11, IntPtr.Zero, IntPtr.Zero))
+        Assert.True(frm.IsDisposed)
+    End Sub
 End Class

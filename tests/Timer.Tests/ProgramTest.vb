@@ -26,11 +26,14 @@ Public MustInherit Class ProgramTest
         End Get
     End Property
 
+    Private mObjMain As frmTimer
+
     ''' <summary>The main window as the program opens it.</summary>
     Protected Function StartMain() As frmTimer
-        Forms.frmTimer.Show()
+        mObjMain = Forms.frmTimer
+        mObjMain.Show()
         Pump(300)
-        Return Forms.frmTimer
+        Return mObjMain
     End Function
 
     ''' <summary>Runs the message loop of this thread for aIntMs milliseconds.</summary>
@@ -51,7 +54,7 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Protected Shared Function Field(ByVal aObj As Object, ByVal aStrName As String) As Object
-        Return aObj.GetType().GetField(aStrName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(aObj)
+        Return aObj.GetType().GetField(aStrName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(aObj)
     End Function
 
     ''' <summary>Calls a method that the control does not make public, e.g. OnClick or WndProc.</summary>
@@ -127,6 +130,11 @@ Public MustInherit Class ProgramTest
     End Function
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        ' Mono finalizes a disposed tray icon that still shows, and that fails once the display
+        ' is closed.
+        For Each lObjMain In {mObjMain, TryCast(Field(Forms, "m_frmTimer"), frmTimer)}
+            If lObjMain IsNot Nothing Then lObjMain.ctlNotifyIcon.Visible = False
+        Next
         For Each lObjForm In Application.OpenForms.Cast(Of Form).ToList()
             lObjForm.Dispose()
         Next
