@@ -5,4 +5,4 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/Timer.Tests/Timer.Tests.vbproj -nologo -v q
 out=tests/Timer.Tests/bin/Debug/net48
-bash stubs/run.sh "$out/xunit.console.exe" "$out/Timer.Tests.dll" -parallel none -noappdomain
+timeout 900 bash stubs/run.sh "$out/xunit.console.exe" "$out/Timer.Tests.dll" -parallel none -noappdomain
