@@ -338,8 +338,9 @@ Partial Public Class frmTimer
             e.Cancel = True
             Me.WindowState = FormWindowState.Minimized
             ctlNotifyIcon.ShowBalloonTip(100, "倒计时器", "我在这儿...", ToolTipIcon.Info)
-            Me.Visible = False
+            ' ShowInTaskbar recreates the window, which Mono shows again, so it changes first.
             Me.ShowInTaskbar = False
+            Me.Visible = False
         End If
     End Sub
 
@@ -416,8 +417,9 @@ Partial Public Class frmTimer
     Private Sub frmTimer_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         If Me.WindowState = Windows.Forms.FormWindowState.Minimized Then  '如果窗体最小化了,则隐藏窗体
             ctlNotifyIcon.ShowBalloonTip(100, "倒计时器", "我在这儿...", ToolTipIcon.Info)
-            Me.Visible = False
+            ' ShowInTaskbar recreates the window, which Mono shows again, so it changes first.
             Me.ShowInTaskbar = False
+            Me.Visible = False
         End If
     End Sub
 
