@@ -97,10 +97,14 @@ Public MustInherit Class ProgramTest
     Protected Shared Function Answering(ByVal aAnswer As Action(Of Form), ByVal aAct As Action) As List(Of String)
         Dim lObjSeen As New List(Of String)
         Dim lObjHandled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim lObjShown As New HashSet(Of Form)
         Using lObjTimer As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler lObjTimer.Tick,
                 Sub()
-                    For Each lObjForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not lObjHandled.Contains(f)).ToList()
+                    ' A dialog is answered on the tick after the one that first sees it, once it
+                    ' has finished showing.
+                    For Each lObjForm In Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.IsDisposed AndAlso f.Modal AndAlso f.Visible AndAlso Not lObjHandled.Contains(f)).ToList()
+                        If lObjShown.Add(lObjForm) Then Continue For
                         lObjHandled.Add(lObjForm)
                         If lObjForm.GetType().Name = "MessageBoxForm" Then lObjSeen.Add(lObjForm.Text & "|" & CStr(Field(lObjForm, "msgbox_text")))
                         aAnswer(lObjForm)
@@ -114,12 +118,13 @@ Public MustInherit Class ProgramTest
 
     ''' <summary>The CommonDialog (file or colour dialog) that a dialog form shows.</summary>
     Protected Shared Function CommonDialogOf(ByVal aObjForm As Form) As CommonDialog
-        Return TryCast(Field(aObjForm, "owner"), CommonDialog)
+        Return TryCast(aObjForm.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(aObjForm), CommonDialog)
     End Function
 
     ''' <summary>An answer that types aStrFile into a file dialog and presses Open or Save.</summary>
     Protected Shared Function ChooseFile(ByVal aStrFile As String) As Action(Of Form)
         Return Sub(f)
+                   If TypeOf CommonDialogOf(f) IsNot FileDialog Then Exit Sub
                    f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = aStrFile
                    f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                End Sub
