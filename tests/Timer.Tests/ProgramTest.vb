@@ -18,6 +18,26 @@ Public MustInherit Class ProgramTest
             Directory.Delete(lStrSkin, True)
         Next
         Microsoft.Win32.Registry.CurrentUser.OpenSubKey(clsCnsts.CONST_RUN_AT_STARTUP_KEY, True).DeleteValue("Timer", False)
+        AddHandler mObjGuard.Tick, Sub() CloseForgottenDialogs()
+        mObjGuard.Start()
+    End Sub
+
+    ''' <summary>
+    ''' A dialog that no Answering answers would block the test: it is closed after 5 seconds, and
+    ''' the test fails in Dispose.
+    ''' </summary>
+    Private ReadOnly mObjGuard As New System.Windows.Forms.Timer With {.Interval = 500}
+    Private ReadOnly mObjDialogsSeen As New Dictionary(Of Form, Date)
+    Private ReadOnly mObjUnanswered As New List(Of String)
+
+    Private Sub CloseForgottenDialogs()
+        For Each lObjForm In Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.IsDisposed AndAlso f.Modal AndAlso f.Visible).ToList()
+            If Not mObjDialogsSeen.ContainsKey(lObjForm) Then mObjDialogsSeen(lObjForm) = Now
+            If Now - mObjDialogsSeen(lObjForm) > TimeSpan.FromSeconds(5) Then
+                mObjUnanswered.Add(lObjForm.Text)
+                lObjForm.DialogResult = DialogResult.Cancel
+            End If
+        Next
     End Sub
 
     Friend ReadOnly Property Forms As Global.Timer.My.MyProject.MyForms
@@ -148,5 +168,7 @@ Public MustInherit Class ProgramTest
         Forms.frmSetting = Nothing
         Forms.frmSkinSetting = Nothing
         Forms.dalgAbout = Nothing
+        mObjGuard.Dispose()
+        Assert.Empty(mObjUnanswered)
     End Sub
 End Class
