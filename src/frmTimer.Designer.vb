@@ -7,6 +7,9 @@ Partial Class frmTimer
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
+            ' Mono's NotifyIcon does not join the container it is given: dispose it here, or its
+            ' finalizer takes it out of the tray after the message loop has ended.
+            ctlNotifyIcon.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub

@@ -378,8 +378,11 @@ Public Class JobTests
         Assert.True(frm.Visible)
         Assert.True(frm.ShowInTaskbar)
         Invoke(frm.ctlNotifyIcon, "OnMouseClick", Mouse(1, 1))
+        Dim lBlnIconGone = False
+        AddHandler frm.ctlNotifyIcon.Disposed, Sub() lBlnIconGone = True
         frm.Exit_ToolStripMenuItem.PerformClick()
         Assert.True(frm.IsDisposed)
+        Assert.True(lBlnIconGone)
     End Sub
 
     <Fact>

@@ -155,11 +155,6 @@ Public MustInherit Class ProgramTest
     End Function
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
-        ' Mono finalizes a disposed tray icon that still shows, and that fails once the display
-        ' is closed.
-        For Each lObjMain In {mObjMain, TryCast(Field(Forms, "m_frmTimer"), frmTimer)}
-            If lObjMain IsNot Nothing Then lObjMain.ctlNotifyIcon.Visible = False
-        Next
         For Each lObjForm In Application.OpenForms.Cast(Of Form).ToList()
             lObjForm.Dispose()
         Next
