@@ -46,14 +46,12 @@ Public MustInherit Class ProgramTest
         End Get
     End Property
 
-    Private mObjMain As frmTimer
-
     ''' <summary>The main window as the program opens it.</summary>
     Protected Function StartMain() As frmTimer
-        mObjMain = Forms.frmTimer
-        mObjMain.Show()
+        Dim lObjMain = Forms.frmTimer
+        lObjMain.Show()
         Pump(300)
-        Return mObjMain
+        Return lObjMain
     End Function
 
     ''' <summary>Runs the message loop of this thread for aIntMs milliseconds.</summary>
