@@ -7,7 +7,7 @@ Public Class clsConfigFile
         Return WritePrivateProfileString(aStrApplicationName, aStrKeyName, aStrString, aStrFileName)
     End Function
 
-    Public Shared Function mFnReadValue(ByVal aStrApplicationName As String, ByVal aStrKeyName As String, ByVal aStrDefault As String, ByVal aStrReturnedString As String, ByVal aIntSize As Integer, ByVal aStrFileName As String) As Integer
+    Public Shared Function mFnReadValue(ByVal aStrApplicationName As String, ByVal aStrKeyName As String, ByVal aStrDefault As String, ByRef aStrReturnedString As String, ByVal aIntSize As Integer, ByVal aStrFileName As String) As Integer
         Return GetPrivateProfileString(aStrApplicationName, aStrKeyName, aStrDefault, aStrReturnedString, aIntSize, aStrFileName)
     End Function
 
@@ -53,14 +53,14 @@ Public Class clsConfigFile
 
     ''' <summary>
     ''' Loads the DefaultSaveInfo section written by mFnSaveAsPj into an existing object. Keys
-    ''' missing from the file fall back to the built-in name and the current time.
+    ''' missing from the file fall back to the built-in name, the current time and a term of 0.
     ''' </summary>
     Public Shared Function mFnOpenAsPj(ByRef aStrDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
         ' Each buffer is pre-filled with nulls and the API writes the value into it followed by a
         ' terminator. The value is the text before the first null. A buffer of N characters holds
-        ' at most N - 1 of them, so dates longer than 19 characters come back cut short.
-        Dim lStrStartDateTime As String = New String(Chr(0), 20)
-        Dim lStrStopDateTime As String = New String(Chr(0), 20)
+        ' at most N - 1 of them, so dates longer than 49 characters come back cut short.
+        Dim lStrStartDateTime As String = New String(Chr(0), 50)
+        Dim lStrStopDateTime As String = New String(Chr(0), 50)
         Dim lStrPjName As String = New String(Chr(0), 50)
         Dim lStrTerm As String = New String(Chr(0), 50)
         Dim lStrFilePath As String
@@ -74,7 +74,7 @@ Public Class clsConfigFile
             lStrFilePath = aStrFilePath
             GetPrivateProfileString("DefaultSaveInfo", "StopDateTime", Date.Now.ToString, lStrStopDateTime, lStrStopDateTime.Length, lStrFilePath)
             lStrFilePath = aStrFilePath
-            GetPrivateProfileString("DefaultSaveInfo", "Term", Date.Now.ToString, lStrTerm, lStrTerm.Length, lStrFilePath)
+            GetPrivateProfileString("DefaultSaveInfo", "Term", "0", lStrTerm, lStrTerm.Length, lStrFilePath)
 
             ' Assignments happen one at a time, so an exception part-way leaves the object partly
             ' updated when False is returned.
@@ -325,23 +325,23 @@ Public Class clsConfigFile
 
             aObjSkinStruct.mPrTransparentColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
-            GetPrivateProfileString("SkinInfo", "LockBtmLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString("SkinInfo", "LockBtmLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
             ' Locations use only two parts. With a limit of 2, a stored "30,12" gives X=30, Y=12.
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpLockBtmLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
 
-            GetPrivateProfileString("SkinInfo", "CloseBtmLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString("SkinInfo", "CloseBtmLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpCloseBtmLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
 
-            GetPrivateProfileString("SkinInfo", "TitleLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString("SkinInfo", "TitleLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpTitleLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
 
-            GetPrivateProfileString("SkinInfo", "NumberLocation", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString("SkinInfo", "NumberLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpNumLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))

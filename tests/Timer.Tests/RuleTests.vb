@@ -43,23 +43,40 @@ Public Class ConfigFileTests
     Inherits ProgramTest
 
     <Fact>
-    Public Sub Plan_RoundTripsNameTimesAndTerm()
-        Dim lObjPlan As New clsCalDateTime With {.mPrpStartDateTime = New DateTime(2026, 3, 4, 5, 6, 7), .mPrpStopDateTime = New DateTime(2027, 12, 31, 23, 59, 58), .mPrpTerm = 42}
-        Assert.True(clsConfigFile.mFnSaveAsPj("期末", lObjPlan, Dir & "\plan.timer"))
-        Dim lObjRead As New clsCalDateTime
-        Assert.True(clsConfigFile.mFnOpenAsPj(lObjRead, Dir & "\plan.timer"))
-        Assert.Equal("期末", lObjRead.mPrpPjName)
-        Assert.Equal(lObjPlan.mPrpStartDateTime, lObjRead.mPrpStartDateTime)
-        Assert.Equal(lObjPlan.mPrpStopDateTime, lObjRead.mPrpStopDateTime)
-        Assert.Equal(42L, lObjRead.mPrpTerm)
+    Public Sub Plan_RoundTripsNameTimesAndTerm_AlsoUnderA12HourClock()
+        Dim lObjCulture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            For Each lStrCulture In {lObjCulture.Name, "en-US"}
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(lStrCulture)
+                Dim lObjPlan As New clsCalDateTime With {.mPrpStartDateTime = New DateTime(2026, 3, 4, 5, 6, 7), .mPrpStopDateTime = New DateTime(2027, 12, 31, 23, 59, 58), .mPrpTerm = 42}
+                Assert.True(clsConfigFile.mFnSaveAsPj("期末", lObjPlan, Dir & "\plan.timer"))
+                Dim lObjRead As New clsCalDateTime
+                Assert.True(clsConfigFile.mFnOpenAsPj(lObjRead, Dir & "\plan.timer"))
+                Assert.Equal("期末", lObjRead.mPrpPjName)
+                Assert.Equal(lObjPlan.mPrpStartDateTime, lObjRead.mPrpStartDateTime)
+                Assert.Equal(lObjPlan.mPrpStopDateTime, lObjRead.mPrpStopDateTime)
+                Assert.Equal(42L, lObjRead.mPrpTerm)
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = lObjCulture
+        End Try
     End Sub
 
     <Fact>
-    Public Sub Plan_MissingFile_GivesTheDefaultNameAndNow_AndFalse()
-        Dim lObjRead As New clsCalDateTime With {.mPrpPjName = "旧"}
-        Assert.False(clsConfigFile.mFnOpenAsPj(lObjRead, Dir & "\none.timer"))
+    Public Sub Plan_MissingFile_GivesTheDefaultNameNowAndATermOfZero()
+        Dim lObjRead As New clsCalDateTime With {.mPrpPjName = "旧", .mPrpTerm = 7}
+        Assert.True(clsConfigFile.mFnOpenAsPj(lObjRead, Dir & "\none.timer"))
         Assert.Equal("默认", lObjRead.mPrpPjName)
         Assert.InRange(lObjRead.mPrpStopDateTime, Now.AddSeconds(-2), Now)
+        Assert.Equal(0L, lObjRead.mPrpTerm)
+    End Sub
+
+    <Fact>
+    Public Sub ReadValue_PutsTheValueIntoTheCallersBuffer()
+        clsConfigFile.mFnWriteValue("FloatFormInfo", "FloatFormLock", "1", Dir & "\config.ini")
+        Dim lStrValue As String = New String(Chr(0), 10)
+        clsConfigFile.mFnReadValue("FloatFormInfo", "FloatFormLock", "0", lStrValue, lStrValue.Length, Dir & "\config.ini")
+        Assert.Equal("1", Split(lStrValue, Chr(0))(0))
     End Sub
 
     <Fact>
