@@ -176,10 +176,10 @@ Public Class clsPlaySound
 
             If aIntNum < 1000000 And aIntNum >= 10000 Then
                 ' Splits at ten-thousand. For 10203 it speaks 1 and ten-thousand, then a 0 because
-                ' the rest, 203, is under 1000, then 203.
+                ' the rest, 203, is under 1000, then 203. A rest of 0 adds nothing.
                 mPrCheckNumSound(aIntNum \ 10000, enmNumberMode.NORMAL)
                 mPrPlayTenThousandSound()
-                If aIntNum Mod 10000 < 1000 Then
+                If aIntNum Mod 10000 < 1000 And aIntNum Mod 10000 > 0 Then
                     mPrPlayNum(0)
                 End If
                 mPrCheckNumSound(aIntNum Mod 10000, enmNumberMode.NORMAL)
@@ -187,7 +187,7 @@ Public Class clsPlaySound
             ElseIf aIntNum < 10000 And aIntNum >= 1000 Then
                 mPrCheckNumSound(aIntNum \ 1000, enmNumberMode.NORMAL)
                 mPrPlayThousandSound()
-                If aIntNum Mod 1000 < 100 Then
+                If aIntNum Mod 1000 < 100 And aIntNum Mod 1000 > 0 Then
                     mPrPlayNum(0)
                 End If
                 mPrCheckNumSound(aIntNum Mod 1000, enmNumberMode.NORMAL)
@@ -195,7 +195,7 @@ Public Class clsPlaySound
             ElseIf aIntNum < 1000 And aIntNum >= 100 Then
                 mPrCheckNumSound(aIntNum \ 100, enmNumberMode.NORMAL)
                 mPrPlayHundredSound()
-                If aIntNum Mod 100 < 10 Then
+                If aIntNum Mod 100 < 10 And aIntNum Mod 100 > 0 Then
                     mPrPlayNum(0)
                 End If
                 mPrCheckNumSound(aIntNum Mod 100, enmNumberMode.NORMAL)
@@ -423,22 +423,23 @@ Public Class clsPlaySound
             ' 线程处于stop状态才播放，保证不重复
             If mObjTimeLeftSoundThread.ThreadState = ThreadState.Stopped Then
                 ' A .NET Thread cannot be started again once it has finished, so a stopped one is
-                ' replaced by a fresh instance before Start.
+                ' replaced by a fresh instance before Start. One that is still speaking is left
+                ' alone and the request is dropped.
                 mObjTimeLeftSoundThread = New Threading.Thread(AddressOf mPrPlayLeftTime)
             End If
-            mObjTimeLeftSoundThread.Start()
+            If mObjTimeLeftSoundThread.ThreadState = ThreadState.Unstarted Then mObjTimeLeftSoundThread.Start()
 
         ElseIf aBlnMode = enmSoundMode.NOW Then
             If mObjTimeNowSoundThread.ThreadState = ThreadState.Stopped Then
                 mObjTimeNowSoundThread = New Threading.Thread(AddressOf mPrPlayNowTime)
             End If
-            mObjTimeNowSoundThread.Start()
+            If mObjTimeNowSoundThread.ThreadState = ThreadState.Unstarted Then mObjTimeNowSoundThread.Start()
 
         ElseIf aBlnMode = enmSoundMode.NOW_WITH_YEAR Then
             If mObjTimeNowWithYearSoundThread.ThreadState = ThreadState.Stopped Then
                 mObjTimeNowWithYearSoundThread = New Threading.Thread(AddressOf mPrPlayNowWithYearTime)
             End If
-            mObjTimeNowWithYearSoundThread.Start()
+            If mObjTimeNowWithYearSoundThread.ThreadState = ThreadState.Unstarted Then mObjTimeNowWithYearSoundThread.Start()
         End If
     End Sub
 

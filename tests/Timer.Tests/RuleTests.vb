@@ -157,6 +157,7 @@ Public Class PlaySoundTests
                                                                       s.mPrpMins = 45
                                                                       s.mPrpSecs = 20
                                                                   End Sub))
+        Assert.Equal({"LeftTime", "1", "100", "Day"}, Played(clsPlaySound.enmSoundMode.TIME_LEFT, Sub(s) s.mPrpDays = 100))
     End Sub
 
     <Fact>
@@ -173,6 +174,18 @@ Public Class PlaySoundTests
                                                                           s.mPrpMonth = 11
                                                                           s.mPrpDate = 30
                                                                       End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Request_WhileTheSameAnnouncementSpeaks_IsIgnored()
+        For Each lEnmMode As clsPlaySound.enmSoundMode In [Enum].GetValues(GetType(clsPlaySound.enmSoundMode))
+            Dim lObjSound As New clsPlaySound With {.mPrpDays = 999999, .mPrpHours = 23, .mPrpYear = 2026, .mPrpMonth = 12, .mPrpDate = 31}
+            Dim lObjClips = Clips(lObjSound)
+            lObjSound.mPrPlayTimeSound(lEnmMode)
+            lObjSound.mPrPlayTimeSound(lEnmMode)
+            WaitSilent(lObjSound)
+            Assert.Equal(1, lObjClips.Where(Function(c) c = "LeftTime" OrElse c = "Now").Count())
+        Next
     End Sub
 
     <Fact>
