@@ -177,7 +177,7 @@ Partial Public Class frmTimer
 
         Dim objTime As New clsCalDateTime
         Dim objSave As New SaveFileDialog
-        ' If the dialog is cancelled, the plan is still written to this default path.
+        ' If the dialog is cancelled, nothing is written.
         Dim strDefaultFile As String = "\default.timer"
 
         ' While running, the plan's start is taken as Now. While paused, the start time already
@@ -201,6 +201,8 @@ Partial Public Class frmTimer
             If .ShowDialog = Windows.Forms.DialogResult.OK Then  '弹出保存对话框      
                 strDefaultFile = .FileName                  '取得保存文件对话框中的路径值            
 
+            Else
+                Exit Sub
             End If
         End With
 
@@ -545,7 +547,7 @@ Partial Public Class frmTimer
     ''' <remarks></remarks>
     Private Sub tsOpenAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenAs_ToolStripMenuItem.Click, tsOpenAs.Click
         Dim objOpen As New OpenFileDialog    '定义一个打开文件的对话框
-        ' If the dialog is cancelled, this default path is opened instead.
+        ' If the dialog is cancelled, nothing is opened.
         Dim strDefaultFile As String = "\default.timer"
 
         With objOpen
@@ -553,7 +555,7 @@ Partial Public Class frmTimer
             .AddExtension = True '是否为文件名添加扩展名
             .Title = "打开方案" '设置可打开的文件标识
             .Multiselect = False '不可以进行多选
-            If .ShowDialog = Windows.Forms.DialogResult.OK Then strDefaultFile = .FileName '弹出对话窗体
+            If .ShowDialog = Windows.Forms.DialogResult.OK Then strDefaultFile = .FileName Else Exit Sub '弹出对话窗体
         End With
 
         Call clsConfigFile.mFnOpenAsPj(mObjTime, strDefaultFile)    '打开文件

@@ -106,10 +106,14 @@ Public Class JobTests
         frm.btmStop.PerformClick()
         lObjPlan.mPrpStopDateTime = Now.AddMinutes(-1)
         clsConfigFile.mFnSaveAsPj("复习", lObjPlan, Dir & "\review.timer")
-        Dim lObjSeen = Answering(Sub(f) f.DialogResult = DialogResult.OK,
+        Dim lObjSeen = Answering(Sub(f) If CommonDialogOf(f) Is Nothing Then f.DialogResult = DialogResult.OK,
                                  Sub() Answering(ChooseFile(Dir & "/review.timer"), Sub() frm.OpenAs_ToolStripMenuItem.PerformClick()))
         Assert.Equal({"提示|时间已到！"}, lObjSeen)
         Assert.False(frm.ctlTimer.Enabled)
+
+        frm.txtPjName.Text = "不变"
+        Assert.Empty(Answering(Sub(f) f.DialogResult = DialogResult.Cancel, Sub() frm.tsOpenAs.PerformClick()))
+        Assert.Equal("不变", frm.txtPjName.Text)
     End Sub
 
     <Fact>
