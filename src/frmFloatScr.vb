@@ -133,7 +133,7 @@ Public Class frmFloatScr
 
     Private Sub lblTimeValue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTimeValue.Click, Sound_ToolStripMenuItem.Click
         ' Disabled so a second announcement cannot start over a running one. A timer tick turns
-        ' these back on.
+        ' these back on, or while paused the next repaint.
         lblTimeValue.Enabled = False
         Sound_ToolStripMenuItem.Enabled = False
         If mObjDateTime.mPrpAction = clsCalDateTime.EumAction.STOPED Then
@@ -217,6 +217,9 @@ Public Class frmFloatScr
         ElseIf mObjDateTime.mPrpAction = clsCalDateTime.EumAction.PAUSE Then
             ctlTimer.Enabled = False
             ctlNowTimer.Enabled = False
+            ' No tick turns announcing back on while paused, so it is turned on here.
+            lblTimeValue.Enabled = True
+            Sound_ToolStripMenuItem.Enabled = True
         ElseIf mObjDateTime.mPrpAction = clsCalDateTime.EumAction.STOPED Then
             ctlTimer.Enabled = True
             ctlNowTimer.Enabled = False
@@ -278,7 +281,8 @@ Public Class frmFloatScr
             clsConfigFile.mFnWriteSkinName("Default")
         End Try
         ' Copies into a new Bitmap and disposes the loaded image, because Image.FromFile keeps the
-        ' skin file locked while its image lives.
+        ' skin file locked while its image lives. The previous skin's copy is released first.
+        If Not IsNothing(mObjBmp) Then mObjBmp.Dispose()
         mObjBmp = New Bitmap(tmpImg)
         tmpImg.Dispose()
         Me.BackgroundImage = mObjBmp

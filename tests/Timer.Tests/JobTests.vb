@@ -232,6 +232,11 @@ Public Class JobTests
         Invoke(lObjFloat.lblTimeValue, "OnClick", EventArgs.Empty)
         WaitSilent(lObjSound)
         Assert.Equal({"LeftTime", "2", "Min"}, lObjClips.Take(3))
+        frm.btmPause.PerformClick()
+        Invoke(lObjFloat.lblTimeValue, "OnClick", EventArgs.Empty)
+        WaitSilent(lObjSound)
+        Pump(300)
+        Assert.True(lObjFloat.lblTimeValue.Enabled)
 
         frm.Hide()
         lObjFloat.ShowMain_ToolStripMenuItem.PerformClick()
