@@ -276,7 +276,8 @@ Public Class frmSkinSetting
             If MessageBox.Show(Replace(" %P1 皮肤已存在，是否覆盖？", "%P1", txtSkinName.Text), "提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
                 Exit Sub
             End If
-            ' An existing folder keeps its skin.png; only the settings are rewritten.
+            ' An existing folder keeps its skin.png unless another image was loaded; the settings
+            ' are rewritten.
             lBlnEditSkin = True 'True为修改图片，False为新增皮肤
         End If
 
@@ -296,9 +297,9 @@ Public Class frmSkinSetting
         End With
 
         Try
-            If Not lBlnEditSkin Then
-                ' Only a new skin gets the background image, overwriting any skin.png already
-                ' there.
+            If Not lBlnEditSkin Or StrComp(mStrBackGroundImgPath, lStrPath & "\skin.png", CompareMethod.Text) <> 0 Then
+                ' A new skin, or one saved over with another image, gets the background image,
+                ' overwriting any skin.png already there.
                 FileIO.FileSystem.CopyFile(mStrBackGroundImgPath, lStrPath & "\skin.png", True)
             End If
         Catch lObjException
@@ -394,7 +395,8 @@ Public Class frmSkinSetting
                 End Try
                 ' Image.FromFile holds its file open until disposed, so the pixels are copied into
                 ' a new Bitmap and the original is released. This leaves the file free to be
-                ' copied over or deleted.
+                ' copied over or deleted. The previous copy is released first.
+                If Not IsNothing(mObjBmp) Then mObjBmp.Dispose()
                 mObjBmp = New Bitmap(lObjImage)
                 lObjImage.Dispose()
 
@@ -420,14 +422,15 @@ Public Class frmSkinSetting
     End Sub
 
     Private Sub pnlEditSpace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlEditSpace.Click
-        ' Right-click restores the colour held before pick mode. Any click ends pick mode, and a
-        ' left click keeps the colour last hovered.
-        If DirectCast(e, MouseEventArgs).Button = Windows.Forms.MouseButtons.Right Then
+        ' In pick mode a right-click restores the colour held before it. Any click ends pick mode,
+        ' and a left click keeps the colour last hovered.
+        If mBlnGetTransparentColor And DirectCast(e, MouseEventArgs).Button = Windows.Forms.MouseButtons.Right Then
             pnlTransparentColor.BackColor = mObjTransparentColor
         End If
         If mBlnGetTransparentColor Then
             mBlnGetTransparentColor = False
             mPrEnabledAllCtls()
+            pnlEditSpace.Cursor.Dispose()
             pnlEditSpace.Cursor = Cursors.Default
         End If
     End Sub
@@ -482,6 +485,7 @@ Public Class frmSkinSetting
             Exit Sub
         End Try
 
+        If Not IsNothing(mObjBmp) Then mObjBmp.Dispose()
         mObjBmp = New Bitmap(lObjImage)
         lObjImage.Dispose()
 

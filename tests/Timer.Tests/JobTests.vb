@@ -355,6 +355,8 @@ Public Class JobTests
         Invoke(lObjEditor.pnlEditSpace, "OnClick", Mouse(5, 5))
         Assert.True(lObjEditor.lblTitle.Visible)
         Assert.Equal(Color.FromArgb(245, 222, 179).ToArgb(), lObjEditor.pnlTransparentColor.BackColor.ToArgb())
+        Invoke(lObjEditor.pnlEditSpace, "OnClick", Mouse(5, 5, MouseButtons.Right))
+        Assert.Equal(Color.FromArgb(245, 222, 179).ToArgb(), lObjEditor.pnlTransparentColor.BackColor.ToArgb())
 
         lObjEditor.txtSkinName.Text = "Mine"
         Answering(Sub(f) f.DialogResult = DialogResult.OK, Sub() lObjEditor.btmSave.PerformClick())
@@ -366,10 +368,18 @@ Public Class JobTests
         Assert.Equal(lObjEditor.lblTitle.Location, lObjSaved.mPrpTitleLocation)
         Assert.Equal("Mine", lObjEditor.lsbSkinName.SelectedItem)
 
-        Answering(ChooseFile(Dir & "/Skin/Default/skin.png"), Sub() lObjEditor.btmLoad.PerformClick())
+        Using lObjImage As New Bitmap(200, 50)
+            lObjImage.Save(Dir & "/new.png", Imaging.ImageFormat.Png)
+        End Using
+        Answering(ChooseFile(Dir & "/new.png"), Sub() lObjEditor.btmLoad.PerformClick())
         Assert.Equal("", lObjEditor.txtSkinName.Text)
         Assert.Equal(Color.Black, lObjEditor.lblTitle.ForeColor)
-        Assert.Equal(New Size(360, 64), lObjEditor.pnlEditSpace.Size)
+        Assert.Equal(New Size(200, 50), lObjEditor.pnlEditSpace.Size)
+        lObjEditor.txtSkinName.Text = "Mine"
+        Answering(Sub(f) f.DialogResult = DialogResult.OK, Sub() lObjEditor.btmSave.PerformClick())
+        Using lObjSkin = Image.FromFile(Dir & "/Skin/Mine/skin.png")
+            Assert.Equal(New Size(200, 50), lObjSkin.Size)
+        End Using
     End Sub
 
     <Fact>
