@@ -6,8 +6,8 @@ Imports Microsoft.Win32
 ''' </summary>
 Public Class clsChkRegKey
     ''' <summary>
-    ''' Returns True only when the value was written. Removing it returns False, and so does any
-    ''' exception, such as a missing key or an absent value, so False does not tell removal from
+    ''' Returns True only when the value was written. Removing it, present or not, returns False,
+    ''' and so does any exception, such as a missing key, so False does not tell removal from
     ''' failure.
     ''' </summary>
     Public Shared Function mPrSetKey(ByVal aObjKeyValue As Object) As Boolean
@@ -23,7 +23,7 @@ Public Class clsChkRegKey
             Else
                 ' 删除注册表开机运行
                 LocalRegistryKey = Registry.CurrentUser.OpenSubKey(clsCnsts.CONST_RUN_AT_STARTUP_KEY, True)
-                LocalRegistryKey.DeleteValue(clsCnsts.CONST_RUN_AT_STARTUP_SUB_KEY)
+                LocalRegistryKey.DeleteValue(clsCnsts.CONST_RUN_AT_STARTUP_SUB_KEY, False)
                 LocalRegistryKey.Close()
                 Return False
             End If

@@ -121,6 +121,7 @@ Public Class frmSetting
                 lblMusicPath.Text = .FileName
             End If
         End With
+        objFileDialog.Dispose()
 
         ' Changing the label's text raises no CheckedChanged event, so Apply must be re-checked
         ' here.
