@@ -177,8 +177,7 @@ Partial Public Class frmTimer
 
         Dim objTime As New clsCalDateTime
         Dim objSave As New SaveFileDialog
-        ' If the dialog is cancelled, nothing is written.
-        Dim strDefaultFile As String = "\default.timer"
+        Dim strDefaultFile As String
 
         ' While running, the plan's start is taken as Now. While paused, the start time already
         ' stored in mObjTime is kept.
@@ -547,8 +546,7 @@ Partial Public Class frmTimer
     ''' <remarks></remarks>
     Private Sub tsOpenAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenAs_ToolStripMenuItem.Click, tsOpenAs.Click
         Dim objOpen As New OpenFileDialog    '定义一个打开文件的对话框
-        ' If the dialog is cancelled, nothing is opened.
-        Dim strDefaultFile As String = "\default.timer"
+        Dim strDefaultFile As String
 
         With objOpen
             .Filter = "Timer 文件(*.timer)|*.timer" '设置文件过滤  应为Timer文件
