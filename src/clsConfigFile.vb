@@ -15,12 +15,12 @@ Public Class clsConfigFile
     Public Shared Sub mPrSaveToDefaultFile(ByVal aObjDateTime As clsCalDateTime)
         ' The project name is taken from the object itself, so the default file always stores the
         ' name the object currently carries.
-        mFnSaveAsPj(aObjDateTime.mPrpPjName, aObjDateTime, Application.StartupPath & "\default.timer")
+        mFnSaveAsPj(aObjDateTime.mPrpPjName, aObjDateTime, Application.StartupPath & clsCnsts.CONST_DEFAULT_FILE)
     End Sub
 
     Public Shared Sub mPrReadDefaultConfig(ByRef aObjDatetime As clsCalDateTime)
         Dim lstrDateTime As New clsCalDateTime
-        mFnOpenAsPj(lstrDateTime, Application.StartupPath & "\default.timer")
+        mFnOpenAsPj(lstrDateTime, Application.StartupPath & clsCnsts.CONST_DEFAULT_FILE)
         ' The caller's reference is replaced even when the load fails. The caller may then hold an
         ' object whose fields before the failing key were loaded and the rest left as constructed.
         aObjDatetime = lstrDateTime
@@ -28,21 +28,16 @@ Public Class clsConfigFile
 
     Public Shared Function mFnSaveAsPj(ByVal aStrPjName As String, ByVal aObjDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
         Try
-            Dim lStrFilePath As String
-            lStrFilePath = aStrFilePath
             ' WritePrivateProfileString reports failure through its return value, which is ignored
             ' here. True means only that no exception was thrown, not that every key reached the
             ' file.
-            WritePrivateProfileString("DefaultSaveInfo", "PjName", aStrPjName, lStrFilePath)
+            WritePrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_PJ_NAME, aStrPjName, aStrFilePath)
 
-            lStrFilePath = aStrFilePath
-            WritePrivateProfileString("DefaultSaveInfo", "StartDateTime", aObjDateTime.mPrpStartDateTime.ToString, lStrFilePath)
+            WritePrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_STARTDATETIME, aObjDateTime.mPrpStartDateTime.ToString, aStrFilePath)
 
-            lStrFilePath = aStrFilePath
-            WritePrivateProfileString("DefaultSaveInfo", "StopDateTime", aObjDateTime.mPrpStopDateTime.ToString, lStrFilePath)
+            WritePrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_STOPDATETIME, aObjDateTime.mPrpStopDateTime.ToString, aStrFilePath)
 
-            lStrFilePath = aStrFilePath
-            WritePrivateProfileString("DefaultSaveInfo", "Term", aObjDateTime.mPrpTerm.ToString, lStrFilePath)
+            WritePrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_TERM, aObjDateTime.mPrpTerm.ToString, aStrFilePath)
 
             Return True
 
@@ -63,18 +58,12 @@ Public Class clsConfigFile
         Dim lStrStopDateTime As String = New String(Chr(0), 50)
         Dim lStrPjName As String = New String(Chr(0), 50)
         Dim lStrTerm As String = New String(Chr(0), 50)
-        Dim lStrFilePath As String
 
         Try
-            '文件路径全局修改
-            lStrFilePath = aStrFilePath
-            GetPrivateProfileString("DefaultSaveInfo", "PjName", "默认", lStrPjName, lStrPjName.Length, lStrFilePath)
-            lStrFilePath = aStrFilePath
-            GetPrivateProfileString("DefaultSaveInfo", "StartDateTime", Date.Now.ToString, lStrStartDateTime, lStrStartDateTime.Length, lStrFilePath)
-            lStrFilePath = aStrFilePath
-            GetPrivateProfileString("DefaultSaveInfo", "StopDateTime", Date.Now.ToString, lStrStopDateTime, lStrStopDateTime.Length, lStrFilePath)
-            lStrFilePath = aStrFilePath
-            GetPrivateProfileString("DefaultSaveInfo", "Term", "0", lStrTerm, lStrTerm.Length, lStrFilePath)
+            GetPrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_PJ_NAME, clsCnsts.CONST_DEFAULT_SAVE_INFO_DEFAULT_PJ_NAME, lStrPjName, lStrPjName.Length, aStrFilePath)
+            GetPrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_STARTDATETIME, Date.Now.ToString, lStrStartDateTime, lStrStartDateTime.Length, aStrFilePath)
+            GetPrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_STOPDATETIME, Date.Now.ToString, lStrStopDateTime, lStrStopDateTime.Length, aStrFilePath)
+            GetPrivateProfileString(clsCnsts.CONST_DEFAULT_SAVE_INFO, clsCnsts.CONST_DEFAULT_SAVE_INFO_TERM, clsCnsts.CONST_ZERO_VALUE, lStrTerm, lStrTerm.Length, aStrFilePath)
 
             ' Assignments happen one at a time, so an exception part-way leaves the object partly
             ' updated when False is returned.
@@ -103,8 +92,8 @@ Public Class clsConfigFile
             ' A two-character buffer keeps only the first character of each flag. The flag test
             ' below is therefore true for any stored value that starts with 1.
             lStrConfig = New String(Chr(0), 2)
-            GetPrivateProfileString("ConfigInfo", "SystemLoad", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_SYSTEMLOAD, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpSystemLoad = True
             Else
                 aObjConfigStruct.mPrpSystemLoad = False
@@ -113,43 +102,43 @@ Public Class clsConfigFile
             ' Reusing the buffer without clearing it works because each call writes its own
             ' terminator after the new value, so leftovers from the previous key sit beyond the
             ' first null.
-            GetPrivateProfileString("ConfigInfo", "RunLast", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_RUNLAST, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpRunLast = True
             Else
                 aObjConfigStruct.mPrpRunLast = False
             End If
 
-            GetPrivateProfileString("ConfigInfo", "LoadMin", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_LOADMIN, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpLoadMin = True
             Else
                 aObjConfigStruct.mPrpLoadMin = False
             End If
 
-            GetPrivateProfileString("ConfigInfo", "CloseMin", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_CLOSEMIN, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpCloseMin = True
             Else
                 aObjConfigStruct.mPrpCloseMin = False
             End If
 
-            GetPrivateProfileString("ConfigInfo", "FFormOn", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_FFORM_ON, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpFFormOn = True
             Else
                 aObjConfigStruct.mPrpFFormOn = False
             End If
 
-            GetPrivateProfileString("ConfigInfo", "OnClock", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_ONCLOCK, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpOnClock = True
             Else
                 aObjConfigStruct.mPrpOnClock = False
             End If
 
-            GetPrivateProfileString("ConfigInfo", "OnClockWithYear", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_ONCLOCKWITHYEAR, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigStruct.mPrpOnClockWithYear = True
             Else
                 aObjConfigStruct.mPrpOnClockWithYear = False
@@ -158,11 +147,11 @@ Public Class clsConfigFile
             ' Longer buffers are allocated here because skin names and file paths do not fit the
             ' two-character flag buffer. A path longer than 499 characters would be cut short.
             lStrConfig = New String(Chr(0), 100)
-            GetPrivateProfileString("ConfigInfo", "SkinName", "Default", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_SKIN_NAME, clsCnsts.CONST_SKIN_DEFAULT_NAME, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
             aObjConfigStruct.mPrpSkinName = Split(lStrConfig, Chr(0))(0)
 
             lStrConfig = New String(Chr(0), 500)
-            GetPrivateProfileString("ConfigInfo", "SoundFilePath", Application.StartupPath & "\Sound\music.wav", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_SOUNDFILE, Application.StartupPath & clsCnsts.CONST_CONFIG_MUSIC_FILE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
             aObjConfigStruct.mPrpSoundFilePath = Split(lStrConfig, Chr(0))(0)
 
             Return True
@@ -179,55 +168,55 @@ Public Class clsConfigFile
 
         Try
             If aObjConfigStruct.mPrpSystemLoad Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "SystemLoad", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_SYSTEMLOAD, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
             If aObjConfigStruct.mPrpRunLast Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "RunLast", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_RUNLAST, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             If aObjConfigStruct.mPrpLoadMin Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "LoadMin", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_LOADMIN, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             If aObjConfigStruct.mPrpFFormOn Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "FFormOn", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_FFORM_ON, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             If aObjConfigStruct.mPrpCloseMin Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "CloseMin", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_CLOSEMIN, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             If aObjConfigStruct.mPrpOnClock Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "OnClock", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_ONCLOCK, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             If aObjConfigStruct.mPrpOnClockWithYear Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
-            WritePrivateProfileString("ConfigInfo", "OnClockWithYear", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_ONCLOCKWITHYEAR, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             lStrConfig = aObjConfigStruct.mPrpSoundFilePath
-            WritePrivateProfileString("ConfigInfo", "SoundFilePath", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_SOUNDFILE, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             Return True
         Catch ex As Exception
@@ -241,14 +230,14 @@ Public Class clsConfigFile
             ' Stored as "X,Y", the form mFnReadFFormConfig splits on the first comma.
             lStrConfig = aObjConfigFloatForm.mPrpLocation.X.ToString & "," & aObjConfigFloatForm.mPrpLocation.Y.ToString
 
-            WritePrivateProfileString("FloatFormInfo", "FloatFormLocation", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_FFORM_INFO, clsCnsts.CONST_CONFIG_FFORM_LOCATIN, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
             If aObjConfigFloatForm.mPrpLocked Then
-                lStrConfig = "1"
+                lStrConfig = clsCnsts.CONST_TRUE_VALUE
             Else
-                lStrConfig = "0"
+                lStrConfig = clsCnsts.CONST_FALSE_VALUE
             End If
 
-            WritePrivateProfileString("FloatFormInfo", "FloatFormLock", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_FFORM_INFO, clsCnsts.CONST_CONFIG_FFORM_LOCK, lStrConfig, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             Return True
         Catch ex As Exception
@@ -263,7 +252,7 @@ Public Class clsConfigFile
 
         Try
             lStrConfig = New String(Chr(0), 20)
-            GetPrivateProfileString("FloatFormInfo", "FloatFormLocation", "0,0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_FFORM_INFO, clsCnsts.CONST_CONFIG_FFORM_LOCATIN, clsCnsts.CONST_LOCATION_DEFAULT_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
             ' The limit of 2 keeps everything after the first comma in the second part, so
             ' "120,-45" gives X=120, Y=-45. A value with no comma gives only one part, and the
             ' index error makes the function return False.
@@ -274,8 +263,8 @@ Public Class clsConfigFile
             ' The buffer is reset to two characters so the lock flag is read the same way as the
             ' ConfigInfo flags.
             lStrConfig = New String(Chr(0), 2)
-            GetPrivateProfileString("FloatFormInfo", "FloatFormLock", "0", lStrConfig, lStrConfig.Length, Application.StartupPath & "\config.ini")
-            If Split(lStrConfig, Chr(0))(0) = "1" Then
+            GetPrivateProfileString(clsCnsts.CONST_CONFIG_FFORM_INFO, clsCnsts.CONST_CONFIG_FFORM_LOCK, clsCnsts.CONST_FALSE_VALUE, lStrConfig, lStrConfig.Length, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
+            If Split(lStrConfig, Chr(0))(0) = clsCnsts.CONST_TRUE_VALUE Then
                 aObjConfigFloatForm.mPrpLocked = True
             Else
                 aObjConfigFloatForm.mPrpLocked = False
@@ -291,13 +280,12 @@ Public Class clsConfigFile
         Dim lStrSkin As String
         ' The skin name selects the folder Skin\<name>\skin.ini under the executable's directory,
         ' and every key below is read from that one file.
-        Dim lStrSkinName As String = aObjSkinStruct.mPrpSkinName.ToString
         Dim lStrArryConfig As String()
 
         Try
             lStrSkin = New String(Chr(0), 20)
 
-            GetPrivateProfileString("SkinInfo", "LockBtmColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_LOCKBTM_COLOR, clsCnsts.CONST_COLOR_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             ' The four parts are alpha, red, green, blue, matching the order mFnWriteSkinConfig
             ' writes. For example, "255,0,128,64" gives A=255, R=0, G=128, B=64. Any part outside
             ' 0-255 makes FromArgb throw, and the function returns False.
@@ -305,43 +293,43 @@ Public Class clsConfigFile
 
             aObjSkinStruct.mPrpLockBtmColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
-            GetPrivateProfileString("SkinInfo", "CloseBtmColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_CLOSEBTM_COLOR, clsCnsts.CONST_COLOR_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
 
             aObjSkinStruct.mPrpCloseBtmColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
-            GetPrivateProfileString("SkinInfo", "TitleColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TITLE_COLOR, clsCnsts.CONST_COLOR_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
 
             aObjSkinStruct.mPrpTitleColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
-            GetPrivateProfileString("SkinInfo", "NumberColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_NUM_COLOR, clsCnsts.CONST_COLOR_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
 
             aObjSkinStruct.mPrpNumColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
-            GetPrivateProfileString("SkinInfo", "TransparentColor", "255,255,255,255", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TRANSPARENT_COLOR, clsCnsts.CONST_COLOR_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
 
             aObjSkinStruct.mPrTransparentColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
-            GetPrivateProfileString("SkinInfo", "LockBtmLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_LOCKBTM_LOCATION, clsCnsts.CONST_LOCATION_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             ' Locations use only two parts. With a limit of 2, a stored "30,12" gives X=30, Y=12.
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpLockBtmLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
 
-            GetPrivateProfileString("SkinInfo", "CloseBtmLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_CLOSEBTM_LOCATION, clsCnsts.CONST_LOCATION_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpCloseBtmLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
 
-            GetPrivateProfileString("SkinInfo", "TitleLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TITLE_LOCATION, clsCnsts.CONST_LOCATION_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpTitleLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
 
-            GetPrivateProfileString("SkinInfo", "NumberLocation", "0,0", lStrSkin, lStrSkin.Length, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName.ToString & "\skin.ini")
+            GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_NUM_LOCATION, clsCnsts.CONST_LOCATION_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 2)
 
             aObjSkinStruct.mPrpNumLocation = New Point(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)))
@@ -368,7 +356,7 @@ Public Class clsConfigFile
             lArryStrRGBA(6) = aObjSkinStruct.mPrpCloseBtmColor.B.ToString
             lStrSkin = String.Concat(lArryStrRGBA)
 
-            WritePrivateProfileString("SkinInfo", "CloseBtmColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_CLOSEBTM_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lArryStrRGBA(0) = aObjSkinStruct.mPrpLockBtmColor.A.ToString
             lArryStrRGBA(1) = ","
@@ -379,7 +367,7 @@ Public Class clsConfigFile
             lArryStrRGBA(6) = aObjSkinStruct.mPrpLockBtmColor.B.ToString
             lStrSkin = String.Concat(lArryStrRGBA)
 
-            WritePrivateProfileString("SkinInfo", "LockBtmColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_LOCKBTM_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lArryStrRGBA(0) = aObjSkinStruct.mPrpTitleColor.A.ToString
             lArryStrRGBA(1) = ","
@@ -390,7 +378,7 @@ Public Class clsConfigFile
             lArryStrRGBA(6) = aObjSkinStruct.mPrpTitleColor.B.ToString
             lStrSkin = String.Concat(lArryStrRGBA)
 
-            WritePrivateProfileString("SkinInfo", "TitleColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TITLE_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lArryStrRGBA(0) = aObjSkinStruct.mPrpNumColor.A.ToString
             lArryStrRGBA(1) = ","
@@ -401,7 +389,7 @@ Public Class clsConfigFile
             lArryStrRGBA(6) = aObjSkinStruct.mPrpNumColor.B.ToString
             lStrSkin = String.Concat(lArryStrRGBA)
 
-            WritePrivateProfileString("SkinInfo", "NumberColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_NUM_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lArryStrRGBA(0) = aObjSkinStruct.mPrTransparentColor.A.ToString
             lArryStrRGBA(1) = ","
@@ -412,24 +400,24 @@ Public Class clsConfigFile
             lArryStrRGBA(6) = aObjSkinStruct.mPrTransparentColor.B.ToString
             lStrSkin = String.Concat(lArryStrRGBA)
 
-            WritePrivateProfileString("SkinInfo", "TransparentColor", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TRANSPARENT_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             ' Locations are written as "X,Y" to match the two-part split in mFnReadSkinConfig.
             lStrSkin = aObjSkinStruct.mPrpCloseBtmLocation.X.ToString & "," & aObjSkinStruct.mPrpCloseBtmLocation.Y.ToString
 
-            WritePrivateProfileString("SkinInfo", "CloseBtmLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_CLOSEBTM_LOCATION, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lStrSkin = aObjSkinStruct.mPrpLockBtmLocation.X.ToString & "," & aObjSkinStruct.mPrpLockBtmLocation.Y.ToString
 
-            WritePrivateProfileString("SkinInfo", "LockBtmLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_LOCKBTM_LOCATION, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lStrSkin = aObjSkinStruct.mPrpTitleLocation.X.ToString & "," & aObjSkinStruct.mPrpTitleLocation.Y.ToString
 
-            WritePrivateProfileString("SkinInfo", "TitleLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TITLE_LOCATION, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             lStrSkin = aObjSkinStruct.mPrpNumLocation.X.ToString & "," & aObjSkinStruct.mPrpNumLocation.Y.ToString
 
-            WritePrivateProfileString("SkinInfo", "NumberLocation", lStrSkin, Application.StartupPath & "\Skin\" & aObjSkinStruct.mPrpSkinName & "\skin.ini")
+            WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_NUM_LOCATION, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
             Return True
         Catch ex As Exception
@@ -438,11 +426,8 @@ Public Class clsConfigFile
     End Function
     '写入皮肤名称
     Public Shared Function mFnWriteSkinName(ByVal aStrSkinName As String) As Boolean
-        Dim lStrConfig As String
         Try
-            lStrConfig = aStrSkinName
-
-            WritePrivateProfileString("ConfigInfo", "SkinName", lStrConfig, Application.StartupPath & "\config.ini")
+            WritePrivateProfileString(clsCnsts.CONST_CONFIG_INFO, clsCnsts.CONST_CONFIG_SKIN_NAME, aStrSkinName, Application.StartupPath & clsCnsts.CONST_CONFIG_FILE)
 
             Return True
         Catch ex As Exception
