@@ -262,25 +262,25 @@ Public Class clsPlaySound
             ' Callers pass only 0 to 9.
             Select Case aIntNum
                 Case 0
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "0" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_0
                 Case 1
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "1" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_1
                 Case 2
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "2" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_2
                 Case 3
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "3" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_3
                 Case 4
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "4" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_4
                 Case 5
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "5" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_5
                 Case 6
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "6" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_6
                 Case 7
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "7" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_7
                 Case 8
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "8" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_8
                 Case 9
-                    .SoundLocation = Application.StartupPath & "\Sound\" & "9" & ".wav"
+                    .SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_9
             End Select
         End With
         ' Blocks until the clip ends, so the calling worker speaks its clips strictly in order.
@@ -288,60 +288,60 @@ Public Class clsPlaySound
     End Sub
 
     Private Sub mPrPlayTenSound()
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "10" & ".wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_10
         mObjSound.PlaySync()
     End Sub
 
     Private Sub mPrPlayHundredSound()
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "100" & ".wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_100
         mObjSound.PlaySync()
     End Sub
 
     Private Sub mPrPlayThousandSound()
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "1000" & ".wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_1000
         mObjSound.PlaySync()
     End Sub
 
     Private Sub mPrPlayTenThousandSound()
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "10000" & ".wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_10000
         mObjSound.PlaySync()
     End Sub
 
     Private Sub mPrPlayLeftTime()
         ' 播剩余时间的长串
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "LeftTime.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_LEFTTIME
         ' Days, hours, minutes and seconds that are 0 are skipped. With all four at 0, only the
         ' opening clip plays.
         mObjSound.PlaySync()
 
         If mIntDays > 0 Then
             mPrCheckNumSound(mIntDays, enmNumberMode.NORMAL)
-            mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Day.wav"
+            mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_DAY
             mObjSound.PlaySync()
         End If
 
         If mIntHours > 0 Then
             mPrCheckNumSound(mIntHours, enmNumberMode.NORMAL)
-            mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Hour.wav"
+            mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_HOUR
             mObjSound.PlaySync()
         End If
 
         If mIntMins > 0 Then
             mPrCheckNumSound(mIntMins, enmNumberMode.NORMAL)
-            mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Min.wav"
+            mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_MIN
             mObjSound.PlaySync()
         End If
 
         If mIntSecs > 0 Then
             mPrCheckNumSound(mIntSecs, enmNumberMode.NORMAL)
-            mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Sec.wav"
+            mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_SEC
             mObjSound.PlaySync()
         End If
     End Sub
 
     Private Sub mPrPlayNowTime()
         ' 播当前时间的长串
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Now.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_NOW
         mObjSound.PlaySync()
 
         ' NORMAL mode is silent for 0, so hour 0 is spoken through the digit clip directly.
@@ -350,24 +350,24 @@ Public Class clsPlaySound
         Else
             mPrCheckNumSound(mIntHours, enmNumberMode.NORMAL)
         End If
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Oclock.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_OCLOCK
         mObjSound.PlaySync()
 
         ' At exactly the hour, the Just clip replaces minutes and seconds. Otherwise a zero minute
         ' or second is left out.
         If mIntMins = 0 And mIntSecs = 0 Then
-            mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Just.wav"
+            mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_JUST
             mObjSound.PlaySync()
         Else
             If mIntMins <> 0 Then
                 mPrCheckNumSound(mIntMins, enmNumberMode.NORMAL)
-                mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Min.wav"
+                mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_MIN
                 mObjSound.PlaySync()
             End If
 
             If mIntSecs <> 0 Then
                 mPrCheckNumSound(mIntSecs, enmNumberMode.NORMAL)
-                mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Sec.wav"
+                mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_SEC
                 mObjSound.PlaySync()
             End If
         End If
@@ -375,21 +375,21 @@ Public Class clsPlaySound
 
     Private Sub mPrPlayNowWithYearTime()
         ' 播当前日期和时间的长串
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Now.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_NOW
         mObjSound.PlaySync()
 
         ' The year is read digit by digit, while month and date use NORMAL reading, which covers 1
         ' to 31.
         mPrCheckNumSound(mIntYear, enmNumberMode.ONE_BY_ONE)
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Year.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_YEAR
         mObjSound.PlaySync()
 
         mPrCheckNumSound(mIntMonth, enmNumberMode.NORMAL)
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Month.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_MONTH
         mObjSound.PlaySync()
 
         mPrCheckNumSound(mIntDate, enmNumberMode.NORMAL)
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Date.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_DATE
         mObjSound.PlaySync()
 
         If mIntHours = 0 Then
@@ -397,29 +397,29 @@ Public Class clsPlaySound
         Else
             mPrCheckNumSound(mIntHours, enmNumberMode.NORMAL)
         End If
-        mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Oclock.wav"
+        mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_OCLOCK
         mObjSound.PlaySync()
 
         If mIntMins = 0 And mIntSecs = 0 Then
-            mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Just.wav"
+            mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_JUST
             mObjSound.PlaySync()
         Else
             If mIntMins <> 0 Then
                 mPrCheckNumSound(mIntMins, enmNumberMode.NORMAL)
-                mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Min.wav"
+                mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_MIN
                 mObjSound.PlaySync()
             End If
 
             If mIntSecs <> 0 Then
                 mPrCheckNumSound(mIntSecs, enmNumberMode.NORMAL)
-                mObjSound.SoundLocation = Application.StartupPath & "\Sound\" & "Sec.wav"
+                mObjSound.SoundLocation = Application.StartupPath & clsCnsts.SOUND_FILE_SEC
                 mObjSound.PlaySync()
             End If
         End If
     End Sub
 
-    Public Sub mPrPlayTimeSound(ByVal aBlnMode As enmSoundMode)
-        If aBlnMode = enmSoundMode.TIME_LEFT Then
+    Public Sub mPrPlayTimeSound(ByVal aEnmSoundMode As enmSoundMode)
+        If aEnmSoundMode = enmSoundMode.TIME_LEFT Then
             ' 线程处于stop状态才播放，保证不重复
             If mObjTimeLeftSoundThread.ThreadState = ThreadState.Stopped Then
                 ' A .NET Thread cannot be started again once it has finished, so a stopped one is
@@ -429,13 +429,13 @@ Public Class clsPlaySound
             End If
             If mObjTimeLeftSoundThread.ThreadState = ThreadState.Unstarted Then mObjTimeLeftSoundThread.Start()
 
-        ElseIf aBlnMode = enmSoundMode.NOW Then
+        ElseIf aEnmSoundMode = enmSoundMode.NOW Then
             If mObjTimeNowSoundThread.ThreadState = ThreadState.Stopped Then
                 mObjTimeNowSoundThread = New Threading.Thread(AddressOf mPrPlayNowTime)
             End If
             If mObjTimeNowSoundThread.ThreadState = ThreadState.Unstarted Then mObjTimeNowSoundThread.Start()
 
-        ElseIf aBlnMode = enmSoundMode.NOW_WITH_YEAR Then
+        ElseIf aEnmSoundMode = enmSoundMode.NOW_WITH_YEAR Then
             If mObjTimeNowWithYearSoundThread.ThreadState = ThreadState.Stopped Then
                 mObjTimeNowWithYearSoundThread = New Threading.Thread(AddressOf mPrPlayNowWithYearTime)
             End If
@@ -461,7 +461,7 @@ Public Class clsPlaySound
         If lBlnFileExists Then
             mObjMediaPlayer.URL = mStrMusicFilePath.Trim
         Else
-            mObjMediaPlayer.URL = Application.StartupPath & "\Sound\" & "music" & ".wav"
+            mObjMediaPlayer.URL = Application.StartupPath & clsCnsts.SOUND_FILE_MUSIC
         End If
         ' Setting URL starts playback under the player's default autostart, so stop keeps the
         ' music silent until mPrPlayMusic.

@@ -956,12 +956,12 @@ Partial Public Class frmTimer
     ''' 报时
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub mPrPlaySound(ByVal aBlnMode As clsPlaySound.enmSoundMode)
+    Private Sub mPrPlaySound(ByVal aEnmSoundMode As clsPlaySound.enmSoundMode)
 
         Dim dteNow As Date
         Dim nowFile As Date
 
-        If aBlnMode = clsPlaySound.enmSoundMode.TIME_LEFT Then
+        If aEnmSoundMode = clsPlaySound.enmSoundMode.TIME_LEFT Then
             ' These stay disabled until ctlTimer_Tick sees the remaining-time thread Stopped.
             btmSound.Enabled = False                        '不允许按报时
             tsSound.Enabled = False
@@ -971,7 +971,7 @@ Partial Public Class frmTimer
             mObjSound.mPrpHours = CInt(lblHourValue.Text)
             mObjSound.mPrpMins = CInt(lblMinValue.Text)
             mObjSound.mPrpSecs = CInt(lblSecValue.Text)
-        ElseIf aBlnMode = clsPlaySound.enmSoundMode.NOW_WITH_YEAR Then
+        ElseIf aEnmSoundMode = clsPlaySound.enmSoundMode.NOW_WITH_YEAR Then
             dteNow = Date.Now
             ' This stays disabled until ctlNowTimer_Tick sees neither time-of-day thread Running.
             tsNowTime.Enabled = False                       '不允许按报时
@@ -982,7 +982,7 @@ Partial Public Class frmTimer
             mObjSound.mPrpHours = dteNow.Hour
             mObjSound.mPrpMins = dteNow.Minute
             mObjSound.mPrpSecs = dteNow.Second
-        ElseIf aBlnMode = clsPlaySound.enmSoundMode.NOW Then
+        ElseIf aEnmSoundMode = clsPlaySound.enmSoundMode.NOW Then
             nowFile = Date.Now
             tsNowTime.Enabled = False                       '不允许按报时
 
@@ -991,7 +991,7 @@ Partial Public Class frmTimer
             mObjSound.mPrpSecs = nowFile.Second
         End If
 
-        mObjSound.mPrPlayTimeSound(aBlnMode)
+        mObjSound.mPrPlayTimeSound(aEnmSoundMode)
 
     End Sub
 #End Region
