@@ -8,7 +8,7 @@ Public Class clsCalDateTime
     Private mObjStopDateTime As DateTime = Now
     Private mObjStartDateTime As DateTime = Now
     Private mLngTerm As Long = 0
-    Private mObjPjName As String = "默认"
+    Private mObjPjName As String = clsCnsts.CONST_DEFAULT_SAVE_INFO_DEFAULT_PJ_NAME
     Private mEumAction As EumAction = EumAction.STOPED
 
     Public Enum EumAction
@@ -63,7 +63,7 @@ Public Class clsCalDateTime
     End Property
 
     Public Sub mPrCalStopDateTime(ByVal aObjTermDays As Integer, ByVal aObjTermHours As Integer, ByVal aObjTermMins As Integer, ByVal aObjTermSecs As Integer)
-        Dim LocalDateTime As DateTime = New DateTime
+        Dim LocalDateTime As DateTime
 
         ' Round-tripping through the culture's default text drops fractions of a second, so the
         ' stop time lands on a whole second.
@@ -129,7 +129,7 @@ Public Class clsCalDateTime
     ''' </summary>
     Public Function mFnIsOutTime() As Boolean
         If mObjStopDateTime.CompareTo(DateTime.Now) <= 0 Then
-            MessageBox.Show("时间已到！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, 0, False)
+            MessageBox.Show(clsCnsts.CONST_MSG_TIMEOUT, clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, 0, False)
             Return True
         Else
             Return False

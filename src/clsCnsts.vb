@@ -89,9 +89,6 @@ Public Class clsCnsts
     Public Const CONST_DEFAULT_SAVE_INFO_STARTDATETIME As String = "StartDateTime"
     Public Const CONST_DEFAULT_SAVE_INFO_STOPDATETIME As String = "StopDateTime"
     Public Const CONST_DEFAULT_SAVE_INFO_TERM As String = "Term"
-    ''' <summary>
-    ''' Same text as the initial project name in clsCalDateTime; keep the two equal.
-    ''' </summary>
     Public Const CONST_DEFAULT_SAVE_INFO_DEFAULT_PJ_NAME As String = "默认"
 
     ' 配置文件默认存储信息
@@ -113,9 +110,6 @@ Public Class clsCnsts
 
     ' 提示信息
     Public Const CONST_MSG_MSG As String = "提示"
-    ''' <summary>
-    ''' Same text as the literal shown by mFnIsOutTime; that method does not use this constant.
-    ''' </summary>
     Public Const CONST_MSG_TIMEOUT As String = "时间已到！"
     Public Const CONST_MSG_ERROR As String = "输入值过大！"
     Public Const CONST_MSG_HERE As String = "我在这儿..."
