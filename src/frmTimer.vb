@@ -88,7 +88,7 @@ Partial Public Class frmTimer
                 dtpLastTime.Value = mObjTime.mPrpStopDateTime      '设置设定时间的值
             End If
         Catch ex As Exception
-            MessageBox.Show("输入值过大！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(clsCnsts.CONST_MSG_ERROR, clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             dtpLastTime.Value = Now
             Exit Sub
         End Try
@@ -144,8 +144,8 @@ Partial Public Class frmTimer
         If mBlnTimer Then
             ' Only the tick stops. The stored stop time is left as it is and recomputed on resume.
             Me.ctlTimer.Stop()                              '暂停计时
-            Me.btmPause.Text = "恢复(&P)"                   '恢复计时
-            Pause_ToolStripMenuItem.Text = "恢复(&P)"       '菜单项 "恢复(&P)"
+            Me.btmPause.Text = clsCnsts.CONST_RESTART       '恢复计时
+            Pause_ToolStripMenuItem.Text = clsCnsts.CONST_RESTART '菜单项 "恢复(&P)"
             mBlnTimer = False                               '表示已停止
             mObjTime.mPrpAction = clsCalDateTime.EumAction.PAUSE '设置当前的动作为:"暂停"
             frmFloatScr.mPrpDateTime = mObjTime             '把当前的时间状态传入,由浮动窗体显示其状态
@@ -155,8 +155,8 @@ Partial Public Class frmTimer
             mObjTime.mPrpStartDateTime = Now()              '重新设置开始计时时间点
             mObjTime.mPrCalStopDateTime(lblDaysValue.Text, lblHourValue.Text, lblMinValue.Text, lblSecValue.Text) '根据开始停止时间计算标识时间
             Me.ctlTimer.Start()                             '开始计时
-            Me.btmPause.Text = "暂停(&P)"                   '当前状态改为"暂停(&P)"
-            Pause_ToolStripMenuItem.Text = "暂停(&P)"       '菜单项 "暂停(&P)"
+            Me.btmPause.Text = clsCnsts.CONST_PAUSE         '当前状态改为"暂停(&P)"
+            Pause_ToolStripMenuItem.Text = clsCnsts.CONST_PAUSE '菜单项 "暂停(&P)"
             mBlnTimer = True                                '表示正在计时
             mObjTime.mPrpAction = clsCalDateTime.EumAction.RUNNING '设置当前的动作为:"运行中"
             frmFloatScr.mPrpDateTime = mObjTime             '把当前的时间状态传入,由浮动窗体显示其状态
@@ -194,9 +194,9 @@ Partial Public Class frmTimer
 
         With objSave
             .AddExtension = True                            '是否为文件名添加扩展名
-            .Filter = "Timer 文件(*.timer)|*.timer"         '定义文件扩展名
+            .Filter = clsCnsts.CONST_FILE_TYPE              '定义文件扩展名
             .FileName = objTime.mPrpPjName                  '把文件名预先定义为计时器基本值
-            .Title = "方案另存为"                           '保存对话框的标题
+            .Title = clsCnsts.CONST_SAVE_AS                 '保存对话框的标题
             If .ShowDialog = Windows.Forms.DialogResult.OK Then  '弹出保存对话框      
                 strDefaultFile = .FileName                  '取得保存文件对话框中的路径值            
 
@@ -234,7 +234,7 @@ Partial Public Class frmTimer
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub ctlTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlTimer.Tick
-        Dim sngPcntOfTerm As Double                         '获取时间间隔百分比值
+        Dim dblPcntOfTerm As Double                         '获取时间间隔百分比值
 
         ' With Option Strict off, each label text is converted to a number for the comparison. All
         ' four at zero means time is up.
@@ -251,14 +251,14 @@ Partial Public Class frmTimer
             mObjTime.mPrCalDisplayDateTime(Me.lblDaysValue.Text, Me.lblHourValue.Text, Me.lblMinValue.Text, Me.lblSecValue.Text) '倒计时
             Me.mStrBalloonText = Me.lblLeft.Text & Me.lblDaysValue.Text & Me.lblDays2.Text & Me.lblHourValue.Text & Me.lblHour2.Text & Me.lblMinValue.Text & Me.lblMin2.Text & Me.lblSecValue.Text & Me.lblSec2.Text    '定义倒计时值,用于托盘气球提示
             ctlNotifyIcon.Text = Me.mStrBalloonText         '在托盘上信息中心显示倒计时值
-            Me.Text = "倒计时器 - " & Me.txtPjName.Text      '刷新标题
+            Me.Text = clsCnsts.CONST_PROGRAM_NAME & " - " & Me.txtPjName.Text '刷新标题
 
             '更新进度条   
-            sngPcntOfTerm = mObjTime.mFnGetPcntOfTerm(lblDaysValue.Text, lblHourValue.Text, lblMinValue.Text, lblSecValue.Text)
-            ' sngPcntOfTerm is the remaining fraction. Example: 0.25 left gives a bar value of 75
+            dblPcntOfTerm = mObjTime.mFnGetPcntOfTerm(lblDaysValue.Text, lblHourValue.Text, lblMinValue.Text, lblSecValue.Text)
+            ' dblPcntOfTerm is the remaining fraction. Example: 0.25 left gives a bar value of 75
             ' and a tooltip of "75.00%".
-            Me.tsProgressBar.Value = 100 - CInt(100 * sngPcntOfTerm)
-            Me.tsProgressBar.ToolTipText = Format(1 - sngPcntOfTerm, "00.00%").ToString
+            Me.tsProgressBar.Value = 100 - CInt(100 * dblPcntOfTerm)
+            Me.tsProgressBar.ToolTipText = Format(1 - dblPcntOfTerm, clsCnsts.CONST_ZERO_PCNT)
             Me.lblProgress.Text = Me.tsProgressBar.ToolTipText
 
             '如果开启了整点报时的话并已到整点则按照设置报时
@@ -295,7 +295,7 @@ Partial Public Class frmTimer
     ''' <remarks></remarks>
     Private Sub ctlNowTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlNowTimer.Tick
         '显示当前时间
-        Me.tsNowTime.Text = Now.ToString("yyyy-MM-dd HH:mm:ss")
+        Me.tsNowTime.Text = Now.ToString(clsCnsts.CONST_NOW_FORMAT)
 
         ' Runs every tick so that, in target-time mode, the labels follow the clock as Now
         ' approaches the target.
@@ -338,7 +338,7 @@ Partial Public Class frmTimer
             ' end so the form can really close then.
             e.Cancel = True
             Me.WindowState = FormWindowState.Minimized
-            ctlNotifyIcon.ShowBalloonTip(100, "倒计时器", "我在这儿...", ToolTipIcon.Info)
+            ctlNotifyIcon.ShowBalloonTip(100, clsCnsts.CONST_PROGRAM_NAME, clsCnsts.CONST_MSG_HERE, ToolTipIcon.Info)
             ' ShowInTaskbar recreates the window, which Mono shows again, so it changes first.
             Me.ShowInTaskbar = False
             Me.Visible = False
@@ -417,7 +417,7 @@ Partial Public Class frmTimer
     ''' <remarks></remarks>
     Private Sub frmTimer_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         If Me.WindowState = Windows.Forms.FormWindowState.Minimized Then  '如果窗体最小化了,则隐藏窗体
-            ctlNotifyIcon.ShowBalloonTip(100, "倒计时器", "我在这儿...", ToolTipIcon.Info)
+            ctlNotifyIcon.ShowBalloonTip(100, clsCnsts.CONST_PROGRAM_NAME, clsCnsts.CONST_MSG_HERE, ToolTipIcon.Info)
             ' ShowInTaskbar recreates the window, which Mono shows again, so it changes first.
             Me.ShowInTaskbar = False
             Me.Visible = False
@@ -549,9 +549,9 @@ Partial Public Class frmTimer
         Dim strDefaultFile As String
 
         With objOpen
-            .Filter = "Timer 文件(*.timer)|*.timer" '设置文件过滤  应为Timer文件
+            .Filter = clsCnsts.CONST_FILE_TYPE      '设置文件过滤  应为Timer文件
             .AddExtension = True '是否为文件名添加扩展名
-            .Title = "打开方案" '设置可打开的文件标识
+            .Title = clsCnsts.CONST_OPEN_AS '设置可打开的文件标识
             .Multiselect = False '不可以进行多选
             If .ShowDialog = Windows.Forms.DialogResult.OK Then strDefaultFile = .FileName Else Exit Sub '弹出对话窗体
         End With
@@ -645,7 +645,7 @@ Partial Public Class frmTimer
         Me.numMin.Value = Decimal.Zero
         Me.numSec.Value = Decimal.Zero
         Me.dtpLastTime.Value = Now '设定时间默认为当前时间
-        Me.txtPjName.Text = "默认"
+        Me.txtPjName.Text = clsCnsts.CONST_DEFAULT_SAVE_INFO_DEFAULT_PJ_NAME
 
     End Sub
 #End Region
@@ -813,17 +813,17 @@ Partial Public Class frmTimer
             Me.Start_ToolStripMenuItem.Enabled = False
         End If
 
-        Me.btmPause.Text = "暂停(&P)"                   '保证每次打开timer都是从暂停开始
-        Me.Pause_ToolStripMenuItem.Text = "暂停(&P)"
+        Me.btmPause.Text = clsCnsts.CONST_PAUSE         '保证每次打开timer都是从暂停开始
+        Me.Pause_ToolStripMenuItem.Text = clsCnsts.CONST_PAUSE
 
         ' True here means the first Pause click after a reset pauses.
         Me.mBlnTimer = True                                 '恢复暂停
-        Me.Text = "倒计时器"                                '重置标题
+        Me.Text = clsCnsts.CONST_PROGRAM_NAME               '重置标题
         Me.mStrBalloonText = Me.Text                        '重置气流
         Me.ctlNotifyIcon.Text = Me.Text                     '重置托盘文本
 
         Me.tsProgressBar.Value = 0                          '使进度条值为0
-        Me.tsProgressBar.ToolTipText = "------"             '去掉进度条的悬停提示
+        Me.tsProgressBar.ToolTipText = clsCnsts.CONST_NORMAL_PCNT '去掉进度条的悬停提示
         Me.lblProgress.Text = Me.tsProgressBar.ToolTipText  '状态栏显示为"----"
 
         '使浮动窗初始化
@@ -935,9 +935,9 @@ Partial Public Class frmTimer
     Private Sub mPrLoadConfig()
 
         '从文件中读取配置项并初始化摸个结构对象，该结构对象包括一些配置项,并初始化计时控件的间隔时间
-        Me.ctlTimer.Interval = 250
+        Me.ctlTimer.Interval = clsCnsts.CONST_INTERVAL
         ' Both timers run at 250 ms instead of the designer's 1000 ms.
-        Me.ctlNowTimer.Interval = 250
+        Me.ctlNowTimer.Interval = clsCnsts.CONST_INTERVAL
         clsConfigFile.mFnReadConfig(mObjConfigFileStruct)    '从文件中读取配置项并初始化摸个结构对象，该结构对象包括一些配置项
 
         clsChkRegKey.mPraChkKey()                              '检查并设置注册表中是否有该软件的键值对
@@ -959,7 +959,6 @@ Partial Public Class frmTimer
     Private Sub mPrPlaySound(ByVal aEnmSoundMode As clsPlaySound.enmSoundMode)
 
         Dim dteNow As Date
-        Dim nowFile As Date
 
         If aEnmSoundMode = clsPlaySound.enmSoundMode.TIME_LEFT Then
             ' These stay disabled until ctlTimer_Tick sees the remaining-time thread Stopped.
@@ -983,12 +982,12 @@ Partial Public Class frmTimer
             mObjSound.mPrpMins = dteNow.Minute
             mObjSound.mPrpSecs = dteNow.Second
         ElseIf aEnmSoundMode = clsPlaySound.enmSoundMode.NOW Then
-            nowFile = Date.Now
+            dteNow = Date.Now
             tsNowTime.Enabled = False                       '不允许按报时
 
-            mObjSound.mPrpHours = nowFile.Hour
-            mObjSound.mPrpMins = nowFile.Minute
-            mObjSound.mPrpSecs = nowFile.Second
+            mObjSound.mPrpHours = dteNow.Hour
+            mObjSound.mPrpMins = dteNow.Minute
+            mObjSound.mPrpSecs = dteNow.Second
         End If
 
         mObjSound.mPrPlayTimeSound(aEnmSoundMode)
@@ -1006,15 +1005,15 @@ Partial Public Class frmTimer
         If Not frmFloatScr.Created Then                   '浮动窗Created属性为False ，则说明浮动窗尚未打开
             Me.tsFoaltForm.Checked = False
             Me.OpenFForm_ToolStripMenuItem.Checked = False
-            Me.OpenFForm_ToolStripMenuItem.Text = "打开浮动窗"
-            Me.tsFoaltForm.ToolTipText = "打开浮动窗"
-            Me.OpenFForm_ToolStripMenuItem.ToolTipText = "打开浮动窗"
+            Me.OpenFForm_ToolStripMenuItem.Text = clsCnsts.CONST_OPEN_FFORM
+            Me.tsFoaltForm.ToolTipText = clsCnsts.CONST_OPEN_FFORM
+            Me.OpenFForm_ToolStripMenuItem.ToolTipText = clsCnsts.CONST_OPEN_FFORM
         Else                                            '浮动窗Created属性为True ，则说明浮动窗已打开
             Me.tsFoaltForm.Checked = True
             Me.OpenFForm_ToolStripMenuItem.Checked = True
-            Me.OpenFForm_ToolStripMenuItem.Text = "关闭浮动窗"
-            Me.tsFoaltForm.ToolTipText = "关闭浮动窗"
-            Me.OpenFForm_ToolStripMenuItem.ToolTipText = "关闭浮动窗"
+            Me.OpenFForm_ToolStripMenuItem.Text = clsCnsts.CONST_CLOSE_FFORM
+            Me.tsFoaltForm.ToolTipText = clsCnsts.CONST_CLOSE_FFORM
+            Me.OpenFForm_ToolStripMenuItem.ToolTipText = clsCnsts.CONST_CLOSE_FFORM
         End If
 
     End Sub
