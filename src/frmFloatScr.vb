@@ -39,7 +39,7 @@ Public Class frmFloatScr
     End Sub
 
     Private Sub frmFloatScr_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        If True Then
+        If Not clsCnsts.CONFIGGING_STATUS Then
             Call mPrLoadConfig()
             Call mPrSetForm()
             Call mPrInitTimer()
@@ -109,12 +109,12 @@ Public Class frmFloatScr
     Private Sub chkLockForm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkLockForm.Click
         If TopMost Then
             TopMost = False
-            chkLockForm.Text = "○"
-            ctlToolTip.SetToolTip(chkLockForm, "锁定窗口")
+            chkLockForm.Text = clsCnsts.CONST_UNCHECKED_VALUE
+            ctlToolTip.SetToolTip(chkLockForm, clsCnsts.CONST_LOCK)
         Else
             TopMost = True
-            chkLockForm.Text = "－"
-            ctlToolTip.SetToolTip(chkLockForm, "解除锁定")
+            chkLockForm.Text = clsCnsts.CONST_CHECKED_VALUE
+            ctlToolTip.SetToolTip(chkLockForm, clsCnsts.CONST_UNLOCK)
         End If
     End Sub
 
@@ -182,7 +182,7 @@ Public Class frmFloatScr
 #Region "通用函数"
     Private Sub lblTimeValue_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTimeValue.TextChanged, lblTitle.TextChanged
         ctlToolTip.SetToolTip(lblTitle, lblTitle.Text)
-        ctlToolTip.SetToolTip(lblTimeValue, lblTimeValue.Text + vbCr + "点击报时")
+        ctlToolTip.SetToolTip(lblTimeValue, lblTimeValue.Text + vbCr + clsCnsts.CONST_CLICK_SOUND)
     End Sub
 
     Private Sub mPrSetForm()
@@ -190,13 +190,13 @@ Public Class frmFloatScr
         Me.Location = mObjConfigFForm.mPrpLocation
         Me.TopMost = mObjConfigFForm.mPrpLocked
         If Me.TopMost Then
-            chkLockForm.Text = "－"
-            ctlToolTip.SetToolTip(chkLockForm, "解除锁定")
+            chkLockForm.Text = clsCnsts.CONST_CHECKED_VALUE
+            ctlToolTip.SetToolTip(chkLockForm, clsCnsts.CONST_UNLOCK)
         Else
-            chkLockForm.Text = "○"
-            ctlToolTip.SetToolTip(chkLockForm, "锁定窗口")
+            chkLockForm.Text = clsCnsts.CONST_UNCHECKED_VALUE
+            ctlToolTip.SetToolTip(chkLockForm, clsCnsts.CONST_LOCK)
         End If
-        ctlToolTip.SetToolTip(lblClose, "关闭窗口")
+        ctlToolTip.SetToolTip(lblClose, clsCnsts.CONST_CLOSE)
     End Sub
     Private Sub mPrSaveForm()
         mObjConfigFForm.mPrpLocation = Me.Location
@@ -207,7 +207,7 @@ Public Class frmFloatScr
         lblTitle.Text = mObjDateTime.mPrpPjName
         ' 250 ms gives four refreshes per second, so the seconds shown lag the real value by at
         ' most a quarter second.
-        ctlTimer.Interval = 250
+        ctlTimer.Interval = clsCnsts.CONST_INTERVAL
         ' RUNNING and STOPED both tick ctlTimer, to show the countdown or the clock. PAUSE stops
         ' both timers, so the display stays frozen until the next repaint. ctlNowTimer is never
         ' enabled here.
@@ -230,10 +230,10 @@ Public Class frmFloatScr
         If mObjDateTime.mPrpAction = clsCalDateTime.EumAction.RUNNING Or mObjDateTime.mPrpAction = clsCalDateTime.EumAction.PAUSE Then
             mObjDateTime.mPrCalDisplayDateTime(mStrDays, mStrHours, mStrMins, mStrSecs)
             ' For example, 1 day 2 h 3 min 4 s gives "剩余时间:1天2小时3分4秒".
-            lblTimeValue.Text = "剩余时间:%P1天%P2小时%P3分%P4秒".Replace("%P1", mStrDays).Replace("%P2", mStrHours).Replace("%P3", mStrMins).Replace("%P4", mStrSecs)
+            lblTimeValue.Text = clsCnsts.CONST_TIME_VALUE.Replace("%P1", mStrDays).Replace("%P2", mStrHours).Replace("%P3", mStrMins).Replace("%P4", mStrSecs)
         Else
             ' Uses the 24-hour clock, for example "现在时间:2000-01-02 13:04:05".
-            lblTimeValue.Text = "现在时间:%P1".Replace("%P1", Date.Now.ToString("yyyy-MM-dd HH:mm:ss"))
+            lblTimeValue.Text = clsCnsts.CONST_NOW_VALUE.Replace("%P1", Date.Now.ToString(clsCnsts.CONST_NOW_FORMAT))
         End If
     End Sub
 
@@ -265,20 +265,20 @@ Public Class frmFloatScr
         clsConfigFile.mFnReadConfig(mObjConfigFileStruct)
         clsChkRegKey.mPraChkKey()
         ' The layout is StartupPath\Skin\<skin name>\skin.png.
-        mStrBackGroundImgPath = Application.StartupPath + "\Skin\" + mObjConfigFileStruct.mPrpSkinName + "\skin.png"
+        mStrBackGroundImgPath = Application.StartupPath + clsCnsts.CONST_SKIN_FLORDER + mObjConfigFileStruct.mPrpSkinName + clsCnsts.CONST_SKIN_FILE
         mObjConfigSkinStruct.mPrpSkinName = mObjConfigFileStruct.mPrpSkinName
         Dim tmpImg As Image
         Try
             tmpImg = Image.FromFile(mStrBackGroundImgPath.Replace("\", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
-            MessageBox.Show(Replace("加载 %P1 皮肤时出现异常，可能源图片文件已经不存在，请检查！", "%P1", mObjConfigSkinStruct.mPrpSkinName) + "将使用默认皮肤！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            mStrBackGroundImgPath = Application.StartupPath + "\Skin\Default\skin.png"
+            MessageBox.Show(Replace(clsCnsts.CONST_MSG_USE_SKIN_ERROR, "%P1", mObjConfigSkinStruct.mPrpSkinName) + "将使用默认皮肤！", clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            mStrBackGroundImgPath = Application.StartupPath + clsCnsts.CONST_SKIN_FLORDER + clsCnsts.CONST_SKIN_DEFAULT_NAME + clsCnsts.CONST_SKIN_FILE
             ' This load is outside the Try, so if the Default skin file is missing too, the
             ' exception leaves this method.
             tmpImg = Image.FromFile(mStrBackGroundImgPath.Replace("\", IO.Path.DirectorySeparatorChar))
-            mObjConfigFileStruct.mPrpSkinName = "Default"
-            mObjConfigSkinStruct.mPrpSkinName = "Default"
-            clsConfigFile.mFnWriteSkinName("Default")
+            mObjConfigFileStruct.mPrpSkinName = clsCnsts.CONST_SKIN_DEFAULT_NAME
+            mObjConfigSkinStruct.mPrpSkinName = clsCnsts.CONST_SKIN_DEFAULT_NAME
+            clsConfigFile.mFnWriteSkinName(clsCnsts.CONST_SKIN_DEFAULT_NAME)
         End Try
         ' Copies into a new Bitmap and disposes the loaded image, because Image.FromFile keeps the
         ' skin file locked while its image lives. The previous skin's copy is released first.

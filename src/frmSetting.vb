@@ -109,9 +109,9 @@ Public Class frmSetting
     Private Sub btmBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btmBrowse.Click
         Dim objFileDialog As New OpenFileDialog
         With objFileDialog
-            .Filter = "Mp3 文件(*.mp3)|*.mp3|Wave 文件(*.wav)|*.wav|Midi 文件(*.mid)|*.mid"
+            .Filter = clsCnsts.CONST_MUSIC_FILE_TYPE
             .AddExtension = True
-            .Title = "浏览"
+            .Title = clsCnsts.CONST_BROWSE
             .Multiselect = False
             ' The dialog starts from the saved path, not a path picked earlier and not yet
             ' applied.

@@ -117,7 +117,7 @@ Public Class frmSkinSetting
 
         lsbSkinName.Items.Clear()
         '先加载皮肤文件夹中存在的皮肤
-        For Each lStrXName In FileIO.FileSystem.GetDirectories(Application.StartupPath & "\Skin\")
+        For Each lStrXName In FileIO.FileSystem.GetDirectories(Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER)
             lStrXName = FileIO.FileSystem.GetName(lStrXName)
             mObjSkinList.Add(lStrXName)
             lsbSkinName.Items.Add(lStrXName)
@@ -220,28 +220,28 @@ Public Class frmSkinSetting
         Dim lObjException As Exception
 
         '先做一个保险的判断
-        If lsbSkinName.SelectedItem = mObjConfigSkinStruct.mPrpSkinName Or lsbSkinName.SelectedItem = "Default" Then
-            MessageBox.Show("无法删除默认或正在使用的皮肤！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If lsbSkinName.SelectedItem = mObjConfigSkinStruct.mPrpSkinName Or lsbSkinName.SelectedItem = clsCnsts.CONST_SKIN_DEFAULT_NAME Then
+            MessageBox.Show(clsCnsts.CONST_MSG_DELUSINGSKIN, clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
-        If MessageBox.Show(Replace("是否确认删除 %P1 皮肤？", "%P1", lsbSkinName.SelectedItem), "提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
+        If MessageBox.Show(Replace(clsCnsts.CONST_MSG_DELETE, "%P1", lsbSkinName.SelectedItem), clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
             Exit Sub
         End If
 
         Try
             '先删除皮肤图片
-            If FileIO.FileSystem.FileExists(Application.StartupPath & "\Skin\" & lsbSkinName.SelectedItem & "\skin.png") Then
-                FileIO.FileSystem.DeleteFile(Application.StartupPath & "\Skin\" & lsbSkinName.SelectedItem & "\skin.png")
+            If FileIO.FileSystem.FileExists(Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & lsbSkinName.SelectedItem & clsCnsts.CONST_SKIN_FILE) Then
+                FileIO.FileSystem.DeleteFile(Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & lsbSkinName.SelectedItem & clsCnsts.CONST_SKIN_FILE)
             End If
 
             '在删除皮肤文件夹
-            FileIO.FileSystem.DeleteDirectory(Application.StartupPath & "\Skin\" & lsbSkinName.SelectedItem, FileIO.DeleteDirectoryOption.DeleteAllContents)
+            FileIO.FileSystem.DeleteDirectory(Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & lsbSkinName.SelectedItem, FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' The list is rebuilt and the in-use skin reselected, because the deleted name is
             ' gone.
             mPrSelectSkinValue(mObjConfigSkinStruct.mPrpSkinName)
         Catch lObjException
-            MessageBox.Show(Replace("删除 %P1 皮肤时出现异常，可能某些文件正在被使用，请检查！", "%P1", lsbSkinName.SelectedItem), "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(Replace(clsCnsts.CONST_MSG_DELETE_ERROR, "%P1", lsbSkinName.SelectedItem), clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -259,21 +259,21 @@ Public Class frmSkinSetting
         Dim lObjException As Exception
 
         If txtSkinName.Text = "" Then
-            MessageBox.Show("请输入名称！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
+            MessageBox.Show(clsCnsts.CONST_MSG_BLANK_NAME, clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
             Exit Sub
         End If
 
-        Dim lStrPath As String = Application.StartupPath & "\Skin\" & txtSkinName.Text
+        Dim lStrPath As String = Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & txtSkinName.Text
         Dim lBlnEditSkin As Boolean = False
 
-        If MessageBox.Show(Replace("是否确认保存 %P1 皮肤？", "%P1", txtSkinName.Text), "提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
+        If MessageBox.Show(Replace(clsCnsts.CONST_MSG_SAVE_SKIN, "%P1", txtSkinName.Text), clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
             Exit Sub
         End If
 
         If Not FileIO.FileSystem.DirectoryExists(lStrPath) Then
             FileIO.FileSystem.CreateDirectory(lStrPath)
         Else
-            If MessageBox.Show(Replace(" %P1 皮肤已存在，是否覆盖？", "%P1", txtSkinName.Text), "提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
+            If MessageBox.Show(Replace(clsCnsts.CONST_MSG_SAVE_SKIN_OVER, "%P1", txtSkinName.Text), clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Cancel Then
                 Exit Sub
             End If
             ' An existing folder keeps its skin.png unless another image was loaded; the settings
@@ -297,13 +297,13 @@ Public Class frmSkinSetting
         End With
 
         Try
-            If Not lBlnEditSkin Or StrComp(mStrBackGroundImgPath, lStrPath & "\skin.png", CompareMethod.Text) <> 0 Then
+            If Not lBlnEditSkin Or StrComp(mStrBackGroundImgPath, lStrPath & clsCnsts.CONST_SKIN_FILE, CompareMethod.Text) <> 0 Then
                 ' A new skin, or one saved over with another image, gets the background image,
                 ' overwriting any skin.png already there.
-                FileIO.FileSystem.CopyFile(mStrBackGroundImgPath, lStrPath & "\skin.png", True)
+                FileIO.FileSystem.CopyFile(mStrBackGroundImgPath, lStrPath & clsCnsts.CONST_SKIN_FILE, True)
             End If
         Catch lObjException
-            MessageBox.Show(Replace("保存 %P1 皮肤时出现异常，可能源图片文件已经不存在，请检查！", "%P1", txtSkinName.Text), "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(Replace(clsCnsts.CONST_MSG_SAVE_SKIN_ERROR, "%P1", txtSkinName.Text), clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -325,11 +325,11 @@ Public Class frmSkinSetting
     Private Sub txtSkinName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSkinName.KeyPress
         ' The name becomes a folder under Skin, so characters Windows forbids in file names are
         ' refused as they are typed.
-        If Regex.IsMatch(e.KeyChar, "[\/:?*|<>\\""]") Then
+        If Regex.IsMatch(e.KeyChar, clsCnsts.CONST_REGEX_FLORDER_NAME) Then
             Dim lObjToolTip As New ToolTip
             lObjToolTip.IsBalloon = True
             lObjToolTip.ShowAlways = True
-            lObjToolTip.Show("名称中不能包含" & vbCr & "/\<>:*?|""", sender, 2000)
+            lObjToolTip.Show(clsCnsts.CONST_MSG_SKIN_NAME_ERROR, sender, 2000)
 
             ' The typed character is replaced with a null character instead of being inserted.
             e.KeyChar = vbNullChar
@@ -364,7 +364,7 @@ Public Class frmSkinSetting
             mBlnGetTransparentColor = True
             mObjTransparentColor = pnlTransparentColor.BackColor
             mPrDiasabledAllCtls()
-            pnlEditSpace.Cursor = New Cursor(Application.StartupPath & "\Mouse.mou")
+            pnlEditSpace.Cursor = New Cursor(Application.StartupPath & clsCnsts.CONST_MOUSE_CURSOR)
         End If
     End Sub
 
@@ -377,9 +377,9 @@ Public Class frmSkinSetting
     Private Sub btmLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btmLoad.Click
         Dim lObjOpenFileDialog As New OpenFileDialog
         With lObjOpenFileDialog
-            .Filter = "png 文件(*.png)|*.png"
+            .Filter = clsCnsts.CONST_IMAGE_FILE_TYPE
             .AddExtension = True
-            .Title = "浏览"
+            .Title = clsCnsts.CONST_BROWSE
             .Multiselect = False
             .InitialDirectory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
 
@@ -390,7 +390,7 @@ Public Class frmSkinSetting
                 Try
                     lObjImage = Image.FromFile(.FileName)
                 Catch lObjException As Exception
-                    MessageBox.Show("导入图片文件出错！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(clsCnsts.CONST_MSG_LOAD_IMAGE_ERROR, clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End Try
                 ' Image.FromFile holds its file open until disposed, so the pixels are copied into
@@ -460,7 +460,7 @@ Public Class frmSkinSetting
         mBlnGetTransparentColor = False
         pnlEditSpace.Cursor = Cursors.Default
         ' Shows the current time as sample text for the value label.
-        lblValue.Text = "现在时间:%P1".Replace("%P1", DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss"))
+        lblValue.Text = clsCnsts.CONST_NOW_VALUE.Replace("%P1", DateTime.Now.ToString(clsCnsts.CONST_NOW_FORMAT))
         txtSkinName.Text = ""
 
     End Sub
@@ -472,7 +472,7 @@ Public Class frmSkinSetting
     Private Sub mPrSetEditSkin()
         Dim lObjException As Exception
 
-        mStrBackGroundImgPath = Application.StartupPath & "\Skin\" & lsbSkinName.SelectedItem & "\" & "skin.png"
+        mStrBackGroundImgPath = Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & lsbSkinName.SelectedItem & clsCnsts.CONST_SKIN_FILE
         ' The struct carries the selected name into the settings read below.
         mObjConfigEditSkinStruct.mPrpSkinName = lsbSkinName.SelectedItem
 
@@ -480,7 +480,7 @@ Public Class frmSkinSetting
         Try
             lObjImage = Image.FromFile(mStrBackGroundImgPath.Replace("\", IO.Path.DirectorySeparatorChar))
         Catch lObjException
-            MessageBox.Show(Replace("加载 %P1 皮肤时出现异常，可能源图片文件已经不存在，请检查！", "%P1", lsbSkinName.SelectedItem), "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(Replace(clsCnsts.CONST_MSG_USE_SKIN_ERROR, "%P1", lsbSkinName.SelectedItem), clsCnsts.CONST_MSG_MSG, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             mPrSetSkinEditerCtls()
             Exit Sub
         End Try
