@@ -19,11 +19,11 @@ Public Class clsConfigFile
     End Sub
 
     Public Shared Sub mPrReadDefaultConfig(ByRef aObjDatetime As clsCalDateTime)
-        Dim lstrDateTime As New clsCalDateTime
-        mFnOpenAsPj(lstrDateTime, Application.StartupPath & clsCnsts.CONST_DEFAULT_FILE)
+        Dim lObjDateTime As New clsCalDateTime
+        mFnOpenAsPj(lObjDateTime, Application.StartupPath & clsCnsts.CONST_DEFAULT_FILE)
         ' The caller's reference is replaced even when the load fails. The caller may then hold an
         ' object whose fields before the failing key were loaded and the rest left as constructed.
-        aObjDatetime = lstrDateTime
+        aObjDatetime = lObjDateTime
     End Sub
 
     Public Shared Function mFnSaveAsPj(ByVal aStrPjName As String, ByVal aObjDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
@@ -50,7 +50,7 @@ Public Class clsConfigFile
     ''' Loads the DefaultSaveInfo section written by mFnSaveAsPj into an existing object. Keys
     ''' missing from the file fall back to the built-in name, the current time and a term of 0.
     ''' </summary>
-    Public Shared Function mFnOpenAsPj(ByRef aStrDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
+    Public Shared Function mFnOpenAsPj(ByRef aObjDateTime As clsCalDateTime, ByVal aStrFilePath As String) As Boolean
         ' Each buffer is pre-filled with nulls and the API writes the value into it followed by a
         ' terminator. The value is the text before the first null. A buffer of N characters holds
         ' at most N - 1 of them, so dates longer than 49 characters come back cut short.
@@ -67,15 +67,15 @@ Public Class clsConfigFile
 
             ' Assignments happen one at a time, so an exception part-way leaves the object partly
             ' updated when False is returned.
-            aStrDateTime.mPrpPjName = Split(lStrPjName, Chr(0))(0)
+            aObjDateTime.mPrpPjName = Split(lStrPjName, Chr(0))(0)
             ' Date.Parse reads with the current culture and the save side uses Date.ToString, also
             ' culture-dependent. A file written under one regional setting may fail to parse under
             ' another, and the load then returns False.
-            aStrDateTime.mPrpStartDateTime = Date.Parse(Split(lStrStartDateTime, Chr(0))(0))
-            aStrDateTime.mPrpStopDateTime = Date.Parse(Split(lStrStopDateTime, Chr(0))(0))
+            aObjDateTime.mPrpStartDateTime = Date.Parse(Split(lStrStartDateTime, Chr(0))(0))
+            aObjDateTime.mPrpStopDateTime = Date.Parse(Split(lStrStopDateTime, Chr(0))(0))
             ' CLng throws on text that is not a number, which ends the load with False after the
             ' name and both dates have already been set.
-            aStrDateTime.mPrpTerm = CLng(Split(lStrTerm, Chr(0))(0))
+            aObjDateTime.mPrpTerm = CLng(Split(lStrTerm, Chr(0))(0))
             Return True
         Catch ex As Exception
             Return False
@@ -311,7 +311,7 @@ Public Class clsConfigFile
             GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TRANSPARENT_COLOR, clsCnsts.CONST_COLOR_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             lStrArryConfig = Split(Split(lStrSkin, Chr(0))(0), ",", 4)
 
-            aObjSkinStruct.mPrTransparentColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
+            aObjSkinStruct.mPrpTransparentColor = Color.FromArgb(CInt(lStrArryConfig(0)), CInt(lStrArryConfig(1)), CInt(lStrArryConfig(2)), CInt(lStrArryConfig(3)))
 
             GetPrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_LOCKBTM_LOCATION, clsCnsts.CONST_LOCATION_DEFAULT_VALUE, lStrSkin, lStrSkin.Length, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
             ' Locations use only two parts. With a limit of 2, a stored "30,12" gives X=30, Y=12.
@@ -391,13 +391,13 @@ Public Class clsConfigFile
 
             WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_NUM_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)
 
-            lArryStrRGBA(0) = aObjSkinStruct.mPrTransparentColor.A.ToString
+            lArryStrRGBA(0) = aObjSkinStruct.mPrpTransparentColor.A.ToString
             lArryStrRGBA(1) = ","
-            lArryStrRGBA(2) = aObjSkinStruct.mPrTransparentColor.R.ToString
+            lArryStrRGBA(2) = aObjSkinStruct.mPrpTransparentColor.R.ToString
             lArryStrRGBA(3) = ","
-            lArryStrRGBA(4) = aObjSkinStruct.mPrTransparentColor.G.ToString
+            lArryStrRGBA(4) = aObjSkinStruct.mPrpTransparentColor.G.ToString
             lArryStrRGBA(5) = ","
-            lArryStrRGBA(6) = aObjSkinStruct.mPrTransparentColor.B.ToString
+            lArryStrRGBA(6) = aObjSkinStruct.mPrpTransparentColor.B.ToString
             lStrSkin = String.Concat(lArryStrRGBA)
 
             WritePrivateProfileString(clsCnsts.CONST_SKIN_CONFIG_INFO, clsCnsts.CONST_SKIN_CONFIG_TRANSPARENT_COLOR, lStrSkin, Application.StartupPath & clsCnsts.CONST_SKIN_FLORDER & aObjSkinStruct.mPrpSkinName & clsCnsts.CONST_SKIN_CONFIG_FILE)

@@ -111,7 +111,7 @@ Public Class clsConfigSkinStruct
         End Set
     End Property
 
-    Public Property mPrTransparentColor() As System.Drawing.Color
+    Public Property mPrpTransparentColor() As System.Drawing.Color
         Get
             Return mObjTransparentColor
         End Get

@@ -253,7 +253,7 @@ Public Class frmFloatScr
             lblTimeValue.Location = .mPrpNumLocation
             ' Pixels of this colour become see-through, which lets the skin image set the window's
             ' shape.
-            Me.TransparencyKey = .mPrTransparentColor
+            Me.TransparencyKey = .mPrpTransparentColor
         End With
 
 
@@ -317,7 +317,7 @@ Public Class frmFloatScr
 
             .mPrpTitleColor = lblTitle.ForeColor
             .mPrpTitleLocation = lblTitle.Location
-            .mPrTransparentColor = Me.TransparencyKey
+            .mPrpTransparentColor = Me.TransparencyKey
         End With
         clsConfigFile.mFnWriteSkinConfig(tmpSkinConigStruct)
     End Sub

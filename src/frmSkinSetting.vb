@@ -293,7 +293,7 @@ Public Class frmSkinSetting
             .mPrpNumLocation = lblValue.Location
             .mPrpTitleColor = lblTitle.ForeColor
             .mPrpTitleLocation = lblTitle.Location
-            .mPrTransparentColor = pnlTransparentColor.BackColor
+            .mPrpTransparentColor = pnlTransparentColor.BackColor
         End With
 
         Try
@@ -502,7 +502,7 @@ Public Class frmSkinSetting
             lblTitle.Location = .mPrpTitleLocation
             lblValue.ForeColor = .mPrpNumColor
             lblValue.Location = .mPrpNumLocation
-            pnlTransparentColor.BackColor = .mPrTransparentColor
+            pnlTransparentColor.BackColor = .mPrpTransparentColor
         End With
 
         txtSkinName.Text = mObjConfigEditSkinStruct.mPrpSkinName
@@ -539,7 +539,7 @@ Public Class frmSkinSetting
                 btmSave.Enabled = True
             ElseIf lblValue.Location <> .mPrpNumLocation Then
                 btmSave.Enabled = True
-            ElseIf pnlTransparentColor.BackColor <> .mPrTransparentColor Then
+            ElseIf pnlTransparentColor.BackColor <> .mPrpTransparentColor Then
                 btmSave.Enabled = True
             ElseIf txtSkinName.Text <> .mPrpSkinName Then
                 btmSave.Enabled = True

@@ -364,7 +364,7 @@ Public Class JobTests
         Assert.True(clsConfigFile.mFnReadSkinConfig(lObjSaved))
         Assert.True(IO.File.Exists(Dir & "/Skin/Mine/skin.png"))
         Assert.Equal(Color.Blue.ToArgb(), lObjSaved.mPrpCloseBtmColor.ToArgb())
-        Assert.Equal(Color.FromArgb(245, 222, 179).ToArgb(), lObjSaved.mPrTransparentColor.ToArgb())
+        Assert.Equal(Color.FromArgb(245, 222, 179).ToArgb(), lObjSaved.mPrpTransparentColor.ToArgb())
         Assert.Equal(lObjEditor.lblTitle.Location, lObjSaved.mPrpTitleLocation)
         Assert.Equal("Mine", lObjEditor.lsbSkinName.SelectedItem)
 

@@ -113,13 +113,13 @@ Public Class ConfigFileTests
         Directory.CreateDirectory(Dir & "/Skin/Round")
         Dim lObjSkin As New clsConfigSkinStruct With {
             .mPrpSkinName = "Round", .mPrpTitleColor = Color.FromArgb(255, 1, 2, 3), .mPrpLockBtmColor = Color.FromArgb(128, 4, 5, 6),
-            .mPrpCloseBtmColor = Color.FromArgb(255, 7, 8, 9), .mPrpNumColor = Color.FromArgb(255, 10, 11, 12), .mPrTransparentColor = Color.FromArgb(255, 13, 14, 15),
+            .mPrpCloseBtmColor = Color.FromArgb(255, 7, 8, 9), .mPrpNumColor = Color.FromArgb(255, 10, 11, 12), .mPrpTransparentColor = Color.FromArgb(255, 13, 14, 15),
             .mPrpTitleLocation = New Point(1, 2), .mPrpLockBtmLocation = New Point(3, 4), .mPrpCloseBtmLocation = New Point(5, 6), .mPrpNumLocation = New Point(7, 8)}
         Assert.True(clsConfigFile.mFnWriteSkinConfig(lObjSkin))
         Dim lObjRead As New clsConfigSkinStruct With {.mPrpSkinName = "Round"}
         Assert.True(clsConfigFile.mFnReadSkinConfig(lObjRead))
-        Assert.Equal({lObjSkin.mPrpTitleColor, lObjSkin.mPrpLockBtmColor, lObjSkin.mPrpCloseBtmColor, lObjSkin.mPrpNumColor, lObjSkin.mPrTransparentColor},
-                     {lObjRead.mPrpTitleColor, lObjRead.mPrpLockBtmColor, lObjRead.mPrpCloseBtmColor, lObjRead.mPrpNumColor, lObjRead.mPrTransparentColor})
+        Assert.Equal({lObjSkin.mPrpTitleColor, lObjSkin.mPrpLockBtmColor, lObjSkin.mPrpCloseBtmColor, lObjSkin.mPrpNumColor, lObjSkin.mPrpTransparentColor},
+                     {lObjRead.mPrpTitleColor, lObjRead.mPrpLockBtmColor, lObjRead.mPrpCloseBtmColor, lObjRead.mPrpNumColor, lObjRead.mPrpTransparentColor})
         Assert.Equal({lObjSkin.mPrpTitleLocation, lObjSkin.mPrpLockBtmLocation, lObjSkin.mPrpCloseBtmLocation, lObjSkin.mPrpNumLocation},
                      {lObjRead.mPrpTitleLocation, lObjRead.mPrpLockBtmLocation, lObjRead.mPrpCloseBtmLocation, lObjRead.mPrpNumLocation})
     End Sub
