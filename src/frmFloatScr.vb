@@ -106,7 +106,7 @@ Public Class frmFloatScr
     ''' It is a Label, so Click toggles the state and the text shows it: "－" means topmost, "○"
     ''' means not.
     ''' </summary>
-    Private Sub chkLockForm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkLockForm.Click
+    Private Sub chkLockForm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkLockForm.Click
         If TopMost Then
             TopMost = False
             chkLockForm.Text = clsCnsts.CONST_UNCHECKED_VALUE

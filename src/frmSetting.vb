@@ -90,7 +90,7 @@ Public Class frmSetting
         Me.mPrSetCtls()
     End Sub
 
-    Private Sub lblMusicPath_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMusicPath.TextChanged
+    Private Sub lblMusicPath_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMusicPath.TextChanged
         ctlToolTip.SetToolTip(lblMusicPath, lblMusicPath.Text)
     End Sub
 

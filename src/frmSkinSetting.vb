@@ -133,7 +133,7 @@ Public Class frmSkinSetting
 #Region "窗体拖放控件处理"
 
     ''' <summary>
-    ''' 开始拖动标签: 记下按下时在标签内的位置, lble_MouseMove 以此计算标签的新位置
+    ''' 开始拖动标签: 记下按下时在标签内的位置, lbl_MouseMove 以此计算标签的新位置
     ''' </summary>
     Private Sub lbl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button = Windows.Forms.MouseButtons.Left Then
@@ -160,7 +160,7 @@ Public Class frmSkinSetting
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub lble_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblValue.MouseMove, lblTitle.MouseMove, lblLockForm.MouseMove, lblClose.MouseMove
+    Private Sub lbl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblValue.MouseMove, lblTitle.MouseMove, lblLockForm.MouseMove, lblClose.MouseMove
         Dim lObjPoint As Point
         If mBlnFormDragging Then
 
@@ -435,7 +435,7 @@ Public Class frmSkinSetting
         End If
     End Sub
 
-    Private Sub btmCancelSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCancelSelect.Click
+    Private Sub lblCancelSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCancelSelect.Click
         ' The colour is restored first, then pick mode is ended through the shared click path.
         pnlTransparentColor.BackColor = mObjTransparentColor
         Call pnlEditSpace_Click(sender, e)

@@ -468,7 +468,7 @@ Partial Public Class frmTimer
 #End Region
 
 #Region "托盘菜单---显示主程序"
-    Private Sub Dispalay_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Display_ToolStripMenuItem.Click
+    Private Sub Display_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Display_ToolStripMenuItem.Click
         '显示主程序窗体
         Me.Visible = True                               '显示窗体
         Me.WindowState = Windows.Forms.FormWindowState.Normal   '显示平常大小的窗体
