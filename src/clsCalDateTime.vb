@@ -84,10 +84,10 @@ Public Class clsCalDateTime
         ' the remaining span taken Mod its unit and made positive. For 1 day 2 h 3 min 4 s left:
         ' Day 1, Hour 26 Mod 24 = 2, Minute 1563 Mod 60 = 3. Each DateDiff reads Now again.
         If mObjStopDateTime.CompareTo(DateTime.Now) <= 0 Then
-            aObjTermDays = "0"
-            aObjTermHours = "0"
-            aObjTermMins = "0"
-            aObjTermSecs = "0"
+            aObjTermDays = clsCnsts.CONST_ZERO_VALUE
+            aObjTermHours = clsCnsts.CONST_ZERO_VALUE
+            aObjTermMins = clsCnsts.CONST_ZERO_VALUE
+            aObjTermSecs = clsCnsts.CONST_ZERO_VALUE
         Else
             ' 设置天数
             aObjTermDays = Math.Abs(DateDiff(DateInterval.Day, mObjStopDateTime, DateTime.Now))

@@ -5,10 +5,10 @@ Public Class frmFloatScr
     ''' %被鼠标选中的窗体坐标
     Private mObjPointClicked As Point
     Private mObjBmp As Bitmap
-    Private mStrDays As String = "0"
-    Private mStrHours As String = "0"
-    Private mStrMins As String = "0"
-    Private mStrSecs As String = "0"
+    Private mStrDays As String = clsCnsts.CONST_ZERO_VALUE
+    Private mStrHours As String = clsCnsts.CONST_ZERO_VALUE
+    Private mStrMins As String = clsCnsts.CONST_ZERO_VALUE
+    Private mStrSecs As String = clsCnsts.CONST_ZERO_VALUE
     Private mObjDateTime As New clsCalDateTime
     Private mObjConfigFForm As New clsConfigFloatForm
     Private mObjSound As New clsPlaySound

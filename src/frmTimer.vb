@@ -115,12 +115,12 @@ Partial Public Class frmTimer
         Handles btmStop.Click, Stop_ToolStripMenuItem.Click
 
         '停止按钮单击事件
-        Me.lblMinValue.Text = "0"                               '刷新计时值
+        Me.lblMinValue.Text = clsCnsts.CONST_ZERO_VALUE         '刷新计时值
         ' The labels are zeroed first. mPrResetCtls and num_ValueChanged then refill them from the
         ' pickers, so after Stop the display shows the originally set duration again.
-        Me.lblSecValue.Text = "0"
-        Me.lblDaysValue.Text = "0"
-        Me.lblHourValue.Text = "0"
+        Me.lblSecValue.Text = clsCnsts.CONST_ZERO_VALUE
+        Me.lblDaysValue.Text = clsCnsts.CONST_ZERO_VALUE
+        Me.lblHourValue.Text = clsCnsts.CONST_ZERO_VALUE
 
 
         Me.ctlTimer.Enabled = False                         '停止计时
